@@ -1,36 +1,4 @@
-Imports dekodiUniversal
-
-#Region "clsSession"
-
-Partial Friend Class clsSession
-    Inherits clsConverterBase.SubSessionBase
-
-    Friend CostCenterMappings As clsCostCenterMappings 'Kostenstellen-Überleitung
-    Friend Log As clsLog    'Integriertes Log-System
-
-#Region "Initializer"
-
-    ''' <summary>
-    ''' Sub-Session initialisieren 
-    ''' </summary>
-    ''' <param name="ParentSession">Die umgebende Session</param>
-    Protected Overrides Sub SubSessionInitialize(ParentSession As clsConverterBase.SessionBase)
-
-        ' CostCenterMappings writes failures through Session.Log whenever a lookup hits a
-        ' mapping whose Addison number is still 0.
-        Log = New clsLog(Me)
-        ' Its constructor sets column defaults and reads the parent's Messenger, so the
-        ' DataSet and the parent session must already exist here.
-        CostCenterMappings = New clsCostCenterMappings(Me)
-
-    End Sub 'SubSessionInitialize()
-
-
-#End Region
-
-End Class 'clsSession
-
-#End Region
+Imports ixnoviaUniversal
 
 #Region "clsLog"
 
@@ -76,7 +44,7 @@ Friend Class clsLog
                 ' The filter is built from the enum's number, giving "Logtype=2". If Compute's
                 ' object result cannot be cast to Integer, for example DBNull, the count is
                 ' reported as 0.
-                intResult = _Session.DataSet.tabLog.Compute("Count", "Logtype=" + CInt(LogTypeID.Failure).ToString)
+                intResult = _Session.DataSet.tabLog.Compute("Count(LogID)", "Logtype=" + CInt(LogTypeID.Failure).ToString)
             Catch icex As InvalidCastException
                 intResult = 0
             Catch ex As Exception

@@ -54,6 +54,7 @@ Friend Class clsConverterBase
         Edit
         [Export]
         Archivate
+        Save
     End Enum
 
     Friend Structure ValidateResult

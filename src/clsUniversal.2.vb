@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Imports dekodiUniversal
+Imports ixnoviaUniversal
 Imports System.Linq
 Partial Friend Class clsUniversal
 

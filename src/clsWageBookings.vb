@@ -12,7 +12,7 @@ Imports PRIVONOR.clsConverterBase
 Friend Class clsWageBookings
 
 	Private _Session As clsSession = Nothing
-	Private _Messenger As dekodiUniversal.Messenger
+	Private _Messenger As ixnoviaUniversal.Messenger
 
 	''' <summary>
 	''' Several defaults set here fail their own validators: PersonalNo, CostCenter and
@@ -48,7 +48,7 @@ Friend Class clsWageBookings
 		End With
 
 		' Range 1 to 99999999, with empty and zero rejected.
-		_PersonalNoValidator = New dekodiUniversal.Validators.IntegerValidator("PersonalNo")
+		_PersonalNoValidator = New ixnoviaUniversal.Validators.IntegerValidator("PersonalNo")
 		With _PersonalNoValidator
 			.BasicType = GetType(Integer)
 			.GeneralMessage = 814
@@ -59,7 +59,7 @@ Friend Class clsWageBookings
 		End With
 
 		' Zero is allowed, because rows without a wage type are kept for remarks and rework.
-		_LANoValidator = New dekodiUniversal.Validators.IntegerValidator("LANo")
+		_LANoValidator = New ixnoviaUniversal.Validators.IntegerValidator("LANo")
 		With _LANoValidator
 			.BasicType = GetType(Integer)
 			.GeneralMessage = 815
@@ -69,7 +69,7 @@ Friend Class clsWageBookings
 			.ZeroAllowed = True
 		End With
 
-		_CostCenterValidator = New dekodiUniversal.Validators.IntegerValidator("CostCenter")
+		_CostCenterValidator = New ixnoviaUniversal.Validators.IntegerValidator("CostCenter")
 		With _CostCenterValidator
 			.BasicType = GetType(Integer)
 			.GeneralMessage = 816
@@ -79,7 +79,7 @@ Friend Class clsWageBookings
 			.ZeroAllowed = False
 		End With
 
-		_AmountValidator = New dekodiUniversal.Validators.DecimalValidator("Amount")
+		_AmountValidator = New ixnoviaUniversal.Validators.DecimalValidator("Amount")
 		With _AmountValidator
 			.BasicType = GetType(Decimal)
 			.GeneralMessage = 817
@@ -89,7 +89,7 @@ Friend Class clsWageBookings
 			.ZeroAllowed = True
 		End With
 
-		_HoursValidator = New dekodiUniversal.Validators.DecimalValidator("Hours")
+		_HoursValidator = New ixnoviaUniversal.Validators.DecimalValidator("Hours")
 		With _HoursValidator
 			.BasicType = GetType(Decimal)
 			.GeneralMessage = 818
@@ -99,7 +99,7 @@ Friend Class clsWageBookings
 			.ZeroAllowed = True
 		End With
 
-		_DaysValidator = New dekodiUniversal.Validators.DecimalValidator("Days")
+		_DaysValidator = New ixnoviaUniversal.Validators.DecimalValidator("Days")
 		With _DaysValidator
 			.BasicType = GetType(Decimal)
 			.GeneralMessage = 819
@@ -109,7 +109,7 @@ Friend Class clsWageBookings
 			.ZeroAllowed = True
 		End With
 
-		_PeriodMonthValidator = New dekodiUniversal.Validators.IntegerValidator("PeriodMonth")
+		_PeriodMonthValidator = New ixnoviaUniversal.Validators.IntegerValidator("PeriodMonth")
 		With _PeriodMonthValidator
 			.BasicType = GetType(Integer)
 			.GeneralMessage = 820
@@ -119,7 +119,7 @@ Friend Class clsWageBookings
 			.ZeroAllowed = False
 		End With
 
-		_PeriodYearValidator = New dekodiUniversal.Validators.IntegerValidator("PeriodYear")
+		_PeriodYearValidator = New ixnoviaUniversal.Validators.IntegerValidator("PeriodYear")
 		With _PeriodYearValidator
 			.BasicType = GetType(Integer)
 			.GeneralMessage = 821
@@ -624,16 +624,16 @@ Friend Class clsWageBookings
 		Return VR
 	End Function
 
-	Private _PersonalNoValidator As dekodiUniversal.Validators.IntegerValidator = Nothing
-	Private _LANoValidator As dekodiUniversal.Validators.IntegerValidator = Nothing
-	Private _CostCenterValidator As dekodiUniversal.Validators.IntegerValidator = Nothing
+	Private _PersonalNoValidator As ixnoviaUniversal.Validators.IntegerValidator = Nothing
+	Private _LANoValidator As ixnoviaUniversal.Validators.IntegerValidator = Nothing
+	Private _CostCenterValidator As ixnoviaUniversal.Validators.IntegerValidator = Nothing
 
-	Private _AmountValidator As dekodiUniversal.Validators.DecimalValidator = Nothing
-	Private _DaysValidator As dekodiUniversal.Validators.DecimalValidator = Nothing
-	Private _HoursValidator As dekodiUniversal.Validators.DecimalValidator = Nothing
+	Private _AmountValidator As ixnoviaUniversal.Validators.DecimalValidator = Nothing
+	Private _DaysValidator As ixnoviaUniversal.Validators.DecimalValidator = Nothing
+	Private _HoursValidator As ixnoviaUniversal.Validators.DecimalValidator = Nothing
 
-	Private _PeriodMonthValidator As dekodiUniversal.Validators.IntegerValidator = Nothing
-	Private _PeriodYearValidator As dekodiUniversal.Validators.IntegerValidator = Nothing
+	Private _PeriodMonthValidator As ixnoviaUniversal.Validators.IntegerValidator = Nothing
+	Private _PeriodYearValidator As ixnoviaUniversal.Validators.IntegerValidator = Nothing
 
 #End Region
 

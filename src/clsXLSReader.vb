@@ -196,7 +196,7 @@ Friend Class clsXLSReader
             '         Funktionen ausführt.  Dies führt bei großen Perositonslisten zu erheblichen
             '         Performanceeinbußen. 
             Dim FileToRead As String = XLSFiles(iFile)
-            Dim FileInfo As dekodiUniversal.Files.SplitFileNameResult = dekodiUniversal.Files.SplitFileName(FileToRead)
+            Dim FileInfo As ixnoviaUniversal.Files.SplitFileNameResult = ixnoviaUniversal.Files.SplitFileName(FileToRead)
             Dim FileName As String = FileInfo.FileName & "." & FileInfo.Extension
             Dim WorkBook As Excel.Workbook = XLSApp.Workbooks.Open(FileToRead)
             If WorkBook Is Nothing Then

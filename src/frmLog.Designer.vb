@@ -31,7 +31,7 @@ Partial Class frmLog
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripButtonShowWorkSheet = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonShowWageBookings = New System.Windows.Forms.ToolStripButton()
-        Me.DataGridview1 = New dekodiUniversal.DataGridview()
+        Me.DataGridview1 = New ixnoviaUniversal.DataGridview()
         Me.ToolStrip1.SuspendLayout()
         CType(Me.DataGridview1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -136,7 +136,7 @@ End Sub
     Friend WithEvents ToolStrip1 As ToolStrip
     Friend WithEvents ToolStripButtonRemoveFilter As ToolStripButton
     Friend WithEvents ToolStripButtonSetFilter As ToolStripButton
-    Friend WithEvents DataGridview1 As dekodiUniversal.DataGridview
+    Friend WithEvents DataGridview1 As ixnoviaUniversal.DataGridview
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents ToolStripButtonShowWorkSheet As ToolStripButton
     Friend WithEvents ToolStripButtonSetDone As ToolStripButton

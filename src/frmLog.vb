@@ -1,5 +1,5 @@
 Imports System.Data
-Imports dekodiUniversal
+Imports ixnoviaUniversal
 Friend Class frmLog
 
 
@@ -37,7 +37,7 @@ Friend Class frmLog
         ' AutoGenerateColumns must be off before DataSource is set, or the grid builds its own
         ' columns from the view; Columns.Clear then drops any that exist. Each column is bound
         ' through DataPropertyName, and its Name is what the handlers look cells up by.
-        _LogView = _Log.LogView()
+        _LogView = _Log.LogView(String.Empty)
 
         With DataGridview1
             .AutoGenerateColumns = False
