@@ -1657,7 +1657,7 @@ Friend Class clsXLSReader
       Dim XLSFiles As New List(Of String)
       ' The pattern matches .xls, .xlsx, .xlsm and similar extensions. Directory.GetFiles throws
       ' if the folder does not exist. The result is never Nothing.
-      Dim RawFiles() As String = IO.Directory.GetFiles(ImportPath, "*.XLS*")
+      Dim RawFiles() As String = IO.Directory.GetFiles(ImportPath).Where(Function(F) IO.Path.GetExtension(F).ToUpper.StartsWith(".XLS")).ToArray
       If Not (RawFiles Is Nothing OrElse RawFiles.Count <= 0) Then
          XLSFiles.AddRange(RawFiles)
       End If
