@@ -1,0 +1,98 @@
+Imports ixnoviaUniversal
+''' <summary>
+''' Grid pieces shared by the screens frmWageBookings, frmPersonalNoMappings and frmCostCenterMappings.
+''' </summary>
+Partial Friend Class clsUniversal
+
+    ''' <summary>
+    ''' Binds the grid to the view without generated columns; AddGridColumn adds them afterwards.
+    ''' </summary>
+    Friend Shared Sub BindGrid(Grid As DataGridView, View As DataView, AllowUserToAddRows As Boolean)
+        With Grid
+            .AutoGenerateColumns = False
+            .DataSource = View
+            .Columns.Clear()
+            .MultiSelect = False
+            .RowTemplate.MinimumHeight = 25
+            .AllowUserToAddRows = AllowUserToAddRows
+            .AllowUserToDeleteRows = True
+            .ShowRowErrors = True
+            .ShowCellErrors = True
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Adds a column named after its field and bound to it: a check box for a Boolean field, else a
+    ''' text box, numbers right-aligned. Width 0 hides the column.
+    ''' </summary>
+    Friend Shared Function AddGridColumn(Grid As DataGridView, FieldName As String, HeaderText As String, Width As Integer) As DataGridViewColumn
+        Dim FieldType As Type = CType(Grid.DataSource, DataView).Table.Columns(FieldName).DataType
+        Dim fc As DataGridViewColumn
+
+        If FieldType Is GetType(Boolean) Then
+            Dim e As New DataGridViewCheckBoxColumn()
+            e.FlatStyle = FlatStyle.Flat
+            fc = e
+            fc.CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+        Else
+            fc = New DataGridViewTextBoxColumn()
+            fc.CellTemplate.Style.Alignment = If(FieldType Is GetType(String), DataGridViewContentAlignment.MiddleLeft, DataGridViewContentAlignment.MiddleRight)
+        End If
+
+        fc.Name = FieldName
+        fc.DataPropertyName = FieldName
+        fc.HeaderText = HeaderText
+        fc.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+        If Width > 0 Then fc.Width = Width
+        fc.Visible = Width > 0
+        Grid.Columns.Add(fc)
+
+        Return fc
+    End Function
+
+    ''' <summary>
+    ''' To be called when the current cell has changed: returns the grid row it has just left, or
+    ''' Nothing while it stays in its row. The new row and rows no longer in the grid are left out.
+    ''' LastRow keeps the current row for the next call.
+    ''' </summary>
+    Friend Shared Function LeftRow(Grid As DataGridView, ByRef LastRow As DataGridViewRow) As DataGridViewRow
+        Dim Result As DataGridViewRow = Nothing
+
+        If Grid.CurrentRow IsNot Nothing Then
+            If LastRow IsNot Nothing AndAlso LastRow IsNot Grid.CurrentRow AndAlso LastRow.DataGridView Is Grid AndAlso Not LastRow.IsNewRow Then Result = LastRow
+            LastRow = Grid.CurrentRow
+        End If
+
+        Return Result
+    End Function
+
+    ''' <summary>
+    ''' Marks the bound data row with the message of a failed row check (the cell checks mark their
+    ''' own), so the error stays visible after the message was shown.
+    ''' </summary>
+    Friend Shared Sub MarkRowError(Row As DataGridViewRow, Result As clsConverterBase.ValidateResult, Messenger As Messenger)
+        Dim drv As DataRowView = TryCast(Row.DataBoundItem, DataRowView)
+
+        If Result.MessageID >= 0 AndAlso drv IsNot Nothing Then
+            Dim ErrorText As String = Messenger.Message(Result.MessageID).Text(Result.MsgParams)
+            drv.Row.SetColumnError(Result.InvalidFieldName, ErrorText)
+            If drv.Row.RowError = "" Then drv.Row.RowError = ErrorText
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' For CellFormatting: copies the errors of the bound data row to the grid row and cell, so the
+    ''' marks also show where the grid does not read them from the data row itself (Mono).
+    ''' </summary>
+    Friend Shared Sub ShowDataErrors(Grid As DataGridView, e As DataGridViewCellFormattingEventArgs)
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse e.RowIndex >= Grid.Rows.Count Then Exit Sub
+
+        Dim gRow As DataGridViewRow = Grid.Rows(e.RowIndex)
+        Dim drv As DataRowView = TryCast(gRow.DataBoundItem, DataRowView)
+        If drv Is Nothing OrElse drv.Row.RowState = DataRowState.Deleted Then Exit Sub
+
+        gRow.ErrorText = drv.Row.RowError
+        gRow.Cells(e.ColumnIndex).ErrorText = drv.Row.GetColumnError(Grid.Columns(e.ColumnIndex).DataPropertyName)
+    End Sub
+
+End Class

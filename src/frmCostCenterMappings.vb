@@ -1,0 +1,86 @@
+Imports ixnoviaUniversal
+Friend Class frmCostCenterMappings
+
+    Private _CostCenterMappings As clsCostCenterMappings = Nothing
+    Private _CostCenterMappingsView As DataView = Nothing
+    Private _Messenger As Messenger = Nothing
+    Private _LastRow As DataGridViewRow = Nothing
+
+    Friend Sub New(ByVal LogicObject As clsCostCenterMappings)
+        MyBase.New()
+
+        ' Dieser Aufruf ist für den Designer erforderlich.
+        InitializeComponent()
+
+        'Added by Programmer
+        TopLevel = False
+        Dock = DockStyle.Fill
+        FormBorderStyle = Windows.Forms.FormBorderStyle.None
+        KeyPreview = True
+
+        ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
+        _CostCenterMappings = LogicObject
+        _Messenger = _CostCenterMappings.Parent.Parent.Messenger
+        SetDataBindings()
+    End Sub
+
+    Private Sub SetDataBindings()
+        _CostCenterMappingsView = _CostCenterMappings.CostCenterMappingsView
+        ' New rows get their defaults from the columns of the table (see clsCostCenterMappings.New).
+        clsUniversal.BindGrid(DataGridview1, _CostCenterMappingsView, True)
+
+        clsUniversal.AddGridColumn(DataGridview1, "CostCenterMappingID", "Nr.", 0)
+        clsUniversal.AddGridColumn(DataGridview1, "CostCenterOrigin", "Kostenstelle Ursprung", 150)
+        clsUniversal.AddGridColumn(DataGridview1, "CostCenterAddison", "Addison-Kostenstelle", 130)
+        clsUniversal.AddGridColumn(DataGridview1, "Ignore", "Aus Berechnung ausklammern", 110)
+        clsUniversal.AddGridColumn(DataGridview1, "ValidFromMonth", "Gültig ab Monat", 90)
+        clsUniversal.AddGridColumn(DataGridview1, "ValidFromYear", "Gültig ab Jahr", 90)
+        clsUniversal.AddGridColumn(DataGridview1, "HoldInView", "Festgehalten", 0)
+    End Sub
+
+    Friend ReadOnly Property LogicObject As clsCostCenterMappings
+        Get
+            Return _CostCenterMappings
+        End Get
+    End Property
+
+    Private Sub DataGridview1_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles DataGridview1.CellValidating
+        _CostCenterMappings.Validate(DataGridview1.Rows(e.RowIndex).Cells(e.ColumnIndex), False)
+    End Sub
+
+    ''' <summary>
+    ''' A row that has been left is checked with its message; a failed row check stays as a mark on it.
+    ''' </summary>
+    Private Sub DataGridview1_CurrentCellChanged(sender As Object, e As EventArgs) Handles DataGridview1.CurrentCellChanged
+        Dim gRow As DataGridViewRow = clsUniversal.LeftRow(DataGridview1, _LastRow)
+        If gRow IsNot Nothing Then clsUniversal.MarkRowError(gRow, _CostCenterMappings.Validate(gRow, True), _Messenger)
+    End Sub
+
+    Private Sub DataGridview1_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DataGridview1.CellFormatting
+        clsUniversal.ShowDataErrors(DataGridview1, e)
+    End Sub
+
+    Private Sub ToolStripButtonSetFilter_Click(sender As Object, e As EventArgs) Handles ToolStripButtonSetFilter.Click
+        DataGridview1.EndEdit()
+        _CostCenterMappings.SetHoldInView()
+        ' A row added here would leave the filtered view at once, so none can be added meanwhile.
+        DataGridview1.AllowUserToAddRows = False
+        _CostCenterMappingsView.RowFilter = "HoldInView=True"
+    End Sub
+
+    Private Sub ToolStripButtonRemoveFilter_Click(sender As Object, e As EventArgs) Handles ToolStripButtonRemoveFilter.Click
+        DataGridview1.EndEdit()
+        ' The filter goes first, so the held rows stay in the grid while their flags are reset.
+        _CostCenterMappingsView.RowFilter = ""
+        _CostCenterMappings.ResetHoldInView()
+        DataGridview1.AllowUserToAddRows = True
+    End Sub
+
+    Private Sub ToolStripButtonToExcel_Click(sender As Object, e As EventArgs) Handles ToolStripButtonToExcel.Click
+        Try
+            clsUniversal.DataGridViewToExcel(DataGridview1, True)
+        Catch ex As Exception
+            _Messenger.Message(824).Show(ex.Message)
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,108 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmPersonalNoMappings
+    Inherits System.Windows.Forms.Form
+
+    'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Wird vom Windows Form-Designer benötigt.
+    Private components As System.ComponentModel.IContainer
+
+    'Hinweis: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
+    'Das Bearbeiten ist mit dem Windows Form-Designer möglich.  
+    'Das Bearbeiten mit dem Code-Editor ist nicht möglich.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.ToolStripButtonSetFilter = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButtonRemoveFilter = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripButtonToExcel = New System.Windows.Forms.ToolStripButton()
+        Me.DataGridview1 = New ixnoviaUniversal.DataGridview()
+        Me.ToolStrip1.SuspendLayout()
+        CType(Me.DataGridview1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(36, 36)
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonSetFilter, Me.ToolStripButtonRemoveFilter, Me.ToolStripSeparator1, Me.ToolStripButtonToExcel})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(1100, 43)
+        Me.ToolStrip1.TabIndex = 0
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'ToolStripButtonSetFilter
+        '
+        Me.ToolStripButtonSetFilter.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButtonSetFilter.Name = "ToolStripButtonSetFilter"
+        Me.ToolStripButtonSetFilter.Size = New System.Drawing.Size(132, 40)
+        Me.ToolStripButtonSetFilter.Text = "Fehlerhafte anzeigen"
+        Me.ToolStripButtonSetFilter.ToolTipText = "Zeigt nur die fehlerhaften Zeilen an."
+        '
+        'ToolStripButtonRemoveFilter
+        '
+        Me.ToolStripButtonRemoveFilter.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButtonRemoveFilter.Name = "ToolStripButtonRemoveFilter"
+        Me.ToolStripButtonRemoveFilter.Size = New System.Drawing.Size(90, 40)
+        Me.ToolStripButtonRemoveFilter.Text = "Alle anzeigen"
+        Me.ToolStripButtonRemoveFilter.ToolTipText = "Hebt den Filter auf und zeigt alle Zeilen an."
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 43)
+        '
+        'ToolStripButtonToExcel
+        '
+        Me.ToolStripButtonToExcel.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButtonToExcel.Name = "ToolStripButtonToExcel"
+        Me.ToolStripButtonToExcel.Size = New System.Drawing.Size(72, 40)
+        Me.ToolStripButtonToExcel.Text = "Nach Excel"
+        Me.ToolStripButtonToExcel.ToolTipText = "Übergibt die angezeigten Zeilen an Excel."
+        '
+        'DataGridview1
+        '
+        Me.DataGridview1.BackgroundColor = System.Drawing.SystemColors.Control
+        Me.DataGridview1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridview1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DataGridview1.Location = New System.Drawing.Point(0, 43)
+        Me.DataGridview1.Name = "DataGridview1"
+        Me.DataGridview1.OpenCombosOnCellMouseClick = True
+        Me.DataGridview1.Size = New System.Drawing.Size(1100, 418)
+        Me.DataGridview1.TabIndex = 1
+        '
+        'frmPersonalNoMappings
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1100, 461)
+        Me.Controls.Add(Me.DataGridview1)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Name = "frmPersonalNoMappings"
+        Me.Text = "Personal-Nrn.-Überleitung"
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        CType(Me.DataGridview1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents ToolStrip1 As ToolStrip
+    Friend WithEvents ToolStripButtonSetFilter As ToolStripButton
+    Friend WithEvents ToolStripButtonRemoveFilter As ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolStripButtonToExcel As ToolStripButton
+    Friend WithEvents DataGridview1 As ixnoviaUniversal.DataGridview
+End Class
