@@ -288,7 +288,7 @@ Friend Class clsConverterBase
             ' On an empty table Compute returns DBNull, and CInt(DBNull) throws
             ' InvalidCastException, so the first mandate keeps number 1. Any other exception is
             ' passed on.
-            NewMandantNo = CInt(_DataSet.tabMandateList.Compute("Max(MandateNo)", ""))
+            NewMandantNo = CInt(_DataSet.tabMandateList.Compute("Max(MandateNo)", "")) + 1
         Catch ex As InvalidCastException
             ' Fehler = einfach 1 bleibt gesetzt
         Catch ex As Exception

@@ -286,9 +286,7 @@ Friend Class clsSession
         With SettingsRow
             .MandateId = Row.MandateID
             .MandateName = Row.MandateName
-            ' A new database always starts with mandate number 1, not the number from the
-            ' converter's mandate list.
-            .MandateNo = 1
+            .MandateNo = Row.MandateNo
             Ds.tabMandateSettings.AddtabMandateSettingsRow(SettingsRow)
             ' Accepting changes makes the seed rows count as unchanged, so they are not reported
             ' as pending edits.

@@ -31,8 +31,8 @@ Friend Class frmMandateSettings
     _Messenger = _Converter.Messenger
     
     _ErrorProvider = New ErrorProvider()
-    ' 0 shows the error icon steadily instead of blinking.
-    _ErrorProvider.BlinkRate = 0
+    ' NeverBlink shows the error icon steadily instead of blinking (BlinkRate 0 fails under Mono).
+    _ErrorProvider.BlinkStyle = ErrorBlinkStyle.NeverBlink
     
     Call SetDataBindings()
     
