@@ -201,10 +201,12 @@ Friend Class clsXLSReader
             Dim WorkBook As Excel.Workbook = XLSApp.Workbooks.Open(FileToRead)
             If WorkBook Is Nothing Then
                XLSOK = False
+               XLSProcessed = False
                _Session.Log.AddLogEntry(clsLog.LogTypeID.Warning, "Die Excel-Arbeitsmappe konnte nicht geöffnet werden oder ist keine Excel-Datei.", FileToRead, FileName, "")
 
             ElseIf WorkBook.Worksheets Is Nothing OrElse WorkBook.Worksheets.Count <= 0 Then
                XLSOK = False
+               XLSProcessed = False
                _Session.Log.AddLogEntry(clsLog.LogTypeID.Warning, "Die Excel-Arbeitsmappe enthält keine Tabellenblätter.", FileToRead, FileName, "")
 
             End If
@@ -304,7 +306,7 @@ Friend Class clsXLSReader
 
             ' The workbook is closed without saving, so the source file is never changed by the
             ' import.
-            WorkBook.Close(False)
+            If Not WorkBook Is Nothing Then WorkBook.Close(False)
 
          Next
 
