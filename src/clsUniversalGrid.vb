@@ -51,6 +51,19 @@ Partial Friend Class clsUniversal
     End Function
 
     ''' <summary>
+    ''' Adds a row with the column defaults to the table of the grid's view (unsorted and unfiltered, so
+    ''' the row comes last) and makes its cell of FieldName the current one. Stands in for the grid's
+    ''' own new row, which Mono's grid adds twice on a bound view and ends after the first edited cell.
+    ''' </summary>
+    Friend Shared Sub AddGridRow(Grid As DataGridView, FieldName As String)
+        Dim Table As DataTable = CType(Grid.DataSource, DataView).Table
+
+        Table.Rows.Add(Table.NewRow())
+        Grid.CurrentCell = Grid.Rows(Grid.Rows.Count - 1).Cells(FieldName)
+        Grid.Focus()
+    End Sub
+
+    ''' <summary>
     ''' To be called when the current cell has changed: returns the grid row it has just left, or
     ''' Nothing while it stays in its row. The new row and rows no longer in the grid are left out.
     ''' LastRow keeps the current row for the next call.

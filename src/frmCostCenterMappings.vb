@@ -26,8 +26,12 @@ Friend Class frmCostCenterMappings
 
     Private Sub SetDataBindings()
         _CostCenterMappingsView = _CostCenterMappings.CostCenterMappingsView
-        ' New rows get their defaults from the columns of the table (see clsCostCenterMappings.New).
-        clsUniversal.BindGrid(DataGridview1, _CostCenterMappingsView, True)
+        ' Unsorted: Mono's grid rebuilds its rows when an edited row moves in a sorted view, which
+        ' breaks the move to the next cell.
+        _CostCenterMappingsView.Sort = ""
+        ' New rows come from "Neue Zeile" (AddGridRow) with the defaults of the table's columns
+        ' (see clsCostCenterMappings.New).
+        clsUniversal.BindGrid(DataGridview1, _CostCenterMappingsView, False)
 
         clsUniversal.AddGridColumn(DataGridview1, "CostCenterMappingID", "Nr.", 0)
         clsUniversal.AddGridColumn(DataGridview1, "CostCenterOrigin", "Kostenstelle Ursprung", 150)
@@ -60,11 +64,15 @@ Friend Class frmCostCenterMappings
         clsUniversal.ShowDataErrors(DataGridview1, e)
     End Sub
 
+    Private Sub ToolStripButtonAddRow_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAddRow.Click
+        clsUniversal.AddGridRow(DataGridview1, "CostCenterOrigin")
+    End Sub
+
     Private Sub ToolStripButtonSetFilter_Click(sender As Object, e As EventArgs) Handles ToolStripButtonSetFilter.Click
         DataGridview1.EndEdit()
         _CostCenterMappings.SetHoldInView()
         ' A row added here would leave the filtered view at once, so none can be added meanwhile.
-        DataGridview1.AllowUserToAddRows = False
+        ToolStripButtonAddRow.Enabled = False
         _CostCenterMappingsView.RowFilter = "HoldInView=True"
     End Sub
 
@@ -73,7 +81,7 @@ Friend Class frmCostCenterMappings
         ' The filter goes first, so the held rows stay in the grid while their flags are reset.
         _CostCenterMappingsView.RowFilter = ""
         _CostCenterMappings.ResetHoldInView()
-        DataGridview1.AllowUserToAddRows = True
+        ToolStripButtonAddRow.Enabled = True
     End Sub
 
     Private Sub ToolStripButtonToExcel_Click(sender As Object, e As EventArgs) Handles ToolStripButtonToExcel.Click

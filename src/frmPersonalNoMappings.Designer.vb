@@ -23,6 +23,7 @@ Partial Class frmPersonalNoMappings
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.ToolStripButtonAddRow = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonSetFilter = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonRemoveFilter = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
@@ -35,12 +36,20 @@ Partial Class frmPersonalNoMappings
         'ToolStrip1
         '
         Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(36, 36)
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonSetFilter, Me.ToolStripButtonRemoveFilter, Me.ToolStripSeparator1, Me.ToolStripButtonToExcel})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonAddRow, Me.ToolStripButtonSetFilter, Me.ToolStripButtonRemoveFilter, Me.ToolStripSeparator1, Me.ToolStripButtonToExcel})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(1100, 43)
         Me.ToolStrip1.TabIndex = 0
         Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'ToolStripButtonAddRow
+        '
+        Me.ToolStripButtonAddRow.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButtonAddRow.Name = "ToolStripButtonAddRow"
+        Me.ToolStripButtonAddRow.Size = New System.Drawing.Size(72, 40)
+        Me.ToolStripButtonAddRow.Text = "Neue Zeile"
+        Me.ToolStripButtonAddRow.ToolTipText = "Fügt am Ende eine neue Zeile an."
         '
         'ToolStripButtonSetFilter
         '
@@ -100,6 +109,7 @@ Partial Class frmPersonalNoMappings
     End Sub
 
     Friend WithEvents ToolStrip1 As ToolStrip
+    Friend WithEvents ToolStripButtonAddRow As ToolStripButton
     Friend WithEvents ToolStripButtonSetFilter As ToolStripButton
     Friend WithEvents ToolStripButtonRemoveFilter As ToolStripButton
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator

@@ -26,8 +26,12 @@ Friend Class frmPersonalNoMappings
 
     Private Sub SetDataBindings()
         _PersonalNoMappingsView = _PersonalNoMappings.PersonalNoMappingsView
-        ' New rows get their defaults from the columns of the table (see clsPersonalNoMappings.New).
-        clsUniversal.BindGrid(DataGridview1, _PersonalNoMappingsView, True)
+        ' Unsorted: Mono's grid rebuilds its rows when an edited row moves in a sorted view, which
+        ' breaks the move to the next cell.
+        _PersonalNoMappingsView.Sort = ""
+        ' New rows come from "Neue Zeile" (AddGridRow) with the defaults of the table's columns
+        ' (see clsPersonalNoMappings.New).
+        clsUniversal.BindGrid(DataGridview1, _PersonalNoMappingsView, False)
 
         clsUniversal.AddGridColumn(DataGridview1, "PersonalNoMappingID", "Nr.", 0)
         clsUniversal.AddGridColumn(DataGridview1, "PersonalNoOrigin", "Pers.-Nr. Ursprung", 120)
@@ -62,11 +66,15 @@ Friend Class frmPersonalNoMappings
         clsUniversal.ShowDataErrors(DataGridview1, e)
     End Sub
 
+    Private Sub ToolStripButtonAddRow_Click(sender As Object, e As EventArgs) Handles ToolStripButtonAddRow.Click
+        clsUniversal.AddGridRow(DataGridview1, "PersonalNoOrigin")
+    End Sub
+
     Private Sub ToolStripButtonSetFilter_Click(sender As Object, e As EventArgs) Handles ToolStripButtonSetFilter.Click
         DataGridview1.EndEdit()
         _PersonalNoMappings.SetHoldInView()
         ' A row added here would leave the filtered view at once, so none can be added meanwhile.
-        DataGridview1.AllowUserToAddRows = False
+        ToolStripButtonAddRow.Enabled = False
         _PersonalNoMappingsView.RowFilter = "HoldInView=True"
     End Sub
 
@@ -75,7 +83,7 @@ Friend Class frmPersonalNoMappings
         ' The filter goes first, so the held rows stay in the grid while their flags are reset.
         _PersonalNoMappingsView.RowFilter = ""
         _PersonalNoMappings.ResetHoldInView()
-        DataGridview1.AllowUserToAddRows = True
+        ToolStripButtonAddRow.Enabled = True
     End Sub
 
     Private Sub ToolStripButtonToExcel_Click(sender As Object, e As EventArgs) Handles ToolStripButtonToExcel.Click

@@ -68,6 +68,29 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub CostCenterMappings_RowAddedAndItsSortColumnsTyped_RowsStayInPlaceAndPassTheChecks()
+        _Data.tabCostCenterMappings.AddtabCostCenterMappingsRow("kst20", 20, False, 1, 2019, False)
+        Dim Screen As frmCostCenterMappings = OpenScreen(Of frmCostCenterMappings)(_Converter.Session)
+        Dim Grid As DataGridView = Screen.DataGridview1
+        Dim Messages As List(Of Integer) = RecordMessages()
+
+        ' Cell by cell as with Tab; in a sorted view the new row would move while the next cell is entered.
+        Screen.ToolStripButtonAddRow.PerformClick()
+        For Each Typed As String() In {({"CostCenterOrigin", "kst10"}), ({"CostCenterAddison", "10"}), ({"ValidFromMonth", "3"}), ({"ValidFromYear", "2020"})}
+            Grid.CurrentCell = Grid.Rows(1).Cells(Typed(0))
+            Grid.BeginEdit(True)
+            Grid.EditingControl.Text = Typed(1)
+        Next
+        Edit(Grid, 0, "ValidFromYear", "2021")
+
+        Assert.Empty(Messages)
+        Assert.Equal({"kst20", "kst10"}, Shown(Grid, "CostCenterOrigin"))
+        Assert.Equal({"2021", "2020"}, Shown(Grid, "ValidFromYear"))
+        Dim Added As dtsSession.tabCostCenterMappingsRow = _Data.tabCostCenterMappings.Single(Function(R) R.CostCenterOrigin = "kst10")
+        Assert.Equal({10, 3}, {Added.CostCenterAddison, Added.ValidFromMonth})
+    End Sub
+
+    <Fact>
     Public Sub WageBookings_FiltersCombine_ShowSourceFile_LANoWithoutAmountIsMarked_Counts()
         With _Data.tabWageBookings
             .AddtabWageBookingsRow(1001, "Max Muster", False, 100, 50D, 0D, 0D, 12, "", "/m/Januar.xlsx", "Januar.xlsx", "Max1", 1, 2024, False, False)
