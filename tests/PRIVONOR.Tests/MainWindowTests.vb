@@ -180,9 +180,10 @@ Public Class MainWindowTests
     Public Sub WrongImperatorPasswordOpensNothing()
         _Folder = TestEnvironment.NewDataFolder()
         Start()
+        Dim OpenBefore As Integer = Application.OpenForms.OfType(Of frmInternalFunctions).Count
         Assert.False(_Form.OpenInternalFunctions("falsch"))
         Assert.Contains(909, _Shown)
-        Assert.Empty(Application.OpenForms.OfType(Of frmInternalFunctions))
+        Assert.Equal(OpenBefore, Application.OpenForms.OfType(Of frmInternalFunctions).Count)
     End Sub
 
 End Class
