@@ -64,6 +64,30 @@ Partial Friend Class clsUniversal
     End Sub
 
     ''' <summary>
+    ''' Removes the data row of the current grid row from its table for good (so the checks and
+    ''' counts that read the whole table meet no deleted row) and makes the cell of the same column
+    ''' in the row that takes its place the current one; False without such a row. Stands in for
+    ''' the grid's own deleting: Mono's grid moves the current cell off a row it removes while the
+    ''' row is still there, so the row check ran on the row being removed, and its exception,
+    ''' caught by the view, left the removal half done with a blank row in the grid.
+    ''' </summary>
+    Friend Shared Function DeleteGridRow(Grid As DataGridView) As Boolean
+        If Grid.CurrentRow Is Nothing OrElse Not TypeOf Grid.CurrentRow.DataBoundItem Is DataRowView Then Return False
+        Dim Row As DataRow = CType(Grid.CurrentRow.DataBoundItem, DataRowView).Row
+        Dim RowIndex As Integer = Grid.CurrentCell.RowIndex
+        Dim ColumnIndex As Integer = Grid.CurrentCell.ColumnIndex
+
+        ' The row is left before it goes, so no row check runs on it; an edit in it is dropped.
+        Grid.CancelEdit()
+        Grid.CurrentCell = Nothing
+        Row.Table.Rows.Remove(Row)
+        If Grid.Rows.Count > 0 Then Grid.CurrentCell = Grid.Rows(Math.Min(RowIndex, Grid.Rows.Count - 1)).Cells(ColumnIndex)
+        Grid.Focus()
+
+        Return True
+    End Function
+
+    ''' <summary>
     ''' To be called when the current cell has changed: returns the grid row it has just left, or
     ''' Nothing while it stays in its row. The new row and rows no longer in the grid are left out.
     ''' LastRow keeps the current row for the next call.

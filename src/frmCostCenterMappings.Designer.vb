@@ -24,6 +24,7 @@ Partial Class frmCostCenterMappings
     Private Sub InitializeComponent()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.ToolStripButtonAddRow = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButtonDeleteRow = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonSetFilter = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonRemoveFilter = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
@@ -36,7 +37,7 @@ Partial Class frmCostCenterMappings
         'ToolStrip1
         '
         Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(36, 36)
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonAddRow, Me.ToolStripButtonSetFilter, Me.ToolStripButtonRemoveFilter, Me.ToolStripSeparator1, Me.ToolStripButtonToExcel})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonAddRow, Me.ToolStripButtonDeleteRow, Me.ToolStripButtonSetFilter, Me.ToolStripButtonRemoveFilter, Me.ToolStripSeparator1, Me.ToolStripButtonToExcel})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(1100, 43)
@@ -50,6 +51,14 @@ Partial Class frmCostCenterMappings
         Me.ToolStripButtonAddRow.Size = New System.Drawing.Size(72, 40)
         Me.ToolStripButtonAddRow.Text = "Neue Zeile"
         Me.ToolStripButtonAddRow.ToolTipText = "Fügt am Ende eine neue Zeile an."
+        '
+        'ToolStripButtonDeleteRow
+        '
+        Me.ToolStripButtonDeleteRow.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButtonDeleteRow.Name = "ToolStripButtonDeleteRow"
+        Me.ToolStripButtonDeleteRow.Size = New System.Drawing.Size(84, 40)
+        Me.ToolStripButtonDeleteRow.Text = "Zeile löschen"
+        Me.ToolStripButtonDeleteRow.ToolTipText = "Löscht die aktuelle Zeile (Entf bei markierter Zeile)."
         '
         'ToolStripButtonSetFilter
         '
@@ -110,6 +119,7 @@ Partial Class frmCostCenterMappings
 
     Friend WithEvents ToolStrip1 As ToolStrip
     Friend WithEvents ToolStripButtonAddRow As ToolStripButton
+    Friend WithEvents ToolStripButtonDeleteRow As ToolStripButton
     Friend WithEvents ToolStripButtonSetFilter As ToolStripButton
     Friend WithEvents ToolStripButtonRemoveFilter As ToolStripButton
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator

@@ -70,6 +70,20 @@ Friend Class frmPersonalNoMappings
         clsUniversal.AddGridRow(DataGridview1, "PersonalNoOrigin")
     End Sub
 
+    Private Sub ToolStripButtonDeleteRow_Click(sender As Object, e As EventArgs) Handles ToolStripButtonDeleteRow.Click
+        clsUniversal.DeleteGridRow(DataGridview1)
+    End Sub
+
+    ''' <summary>
+    ''' Delete on a selected row deletes it as the grid would, whose own deleting fails under Mono.
+    ''' </summary>
+    Private Sub frmPersonalNoMappings_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+        If e.KeyCode = Keys.Delete AndAlso DataGridview1.Focused AndAlso DataGridview1.SelectedRows.Count > 0 Then
+            e.Handled = True
+            ToolStripButtonDeleteRow_Click(Nothing, Nothing)
+        End If
+    End Sub
+
     Private Sub ToolStripButtonSetFilter_Click(sender As Object, e As EventArgs) Handles ToolStripButtonSetFilter.Click
         DataGridview1.EndEdit()
         _PersonalNoMappings.SetHoldInView()

@@ -30,6 +30,7 @@ Partial Class frmWageBookings
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripButtonSetFilter = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonRemoveFilter = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButtonDeleteRow = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripButtonToExcel = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
@@ -42,7 +43,7 @@ Partial Class frmWageBookings
         'ToolStrip1
         '
         Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(36, 36)
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabelSourceFile, Me.ToolStripComboBoxSourceFile, Me.ToolStripLabelPeriod, Me.ToolStripComboBoxPeriod, Me.ToolStripSeparator2, Me.ToolStripButtonSetFilter, Me.ToolStripButtonRemoveFilter, Me.ToolStripSeparator1, Me.ToolStripButtonToExcel, Me.ToolStripSeparator3, Me.ToolStripLabelCounts})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabelSourceFile, Me.ToolStripComboBoxSourceFile, Me.ToolStripLabelPeriod, Me.ToolStripComboBoxPeriod, Me.ToolStripSeparator2, Me.ToolStripButtonSetFilter, Me.ToolStripButtonRemoveFilter, Me.ToolStripButtonDeleteRow, Me.ToolStripSeparator1, Me.ToolStripButtonToExcel, Me.ToolStripSeparator3, Me.ToolStripLabelCounts})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(1441, 43)
@@ -93,6 +94,14 @@ Partial Class frmWageBookings
         Me.ToolStripButtonRemoveFilter.Size = New System.Drawing.Size(90, 40)
         Me.ToolStripButtonRemoveFilter.Text = "Alle anzeigen"
         Me.ToolStripButtonRemoveFilter.ToolTipText = "Hebt den Filter auf und zeigt alle Zeilen an."
+        '
+        'ToolStripButtonDeleteRow
+        '
+        Me.ToolStripButtonDeleteRow.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.ToolStripButtonDeleteRow.Name = "ToolStripButtonDeleteRow"
+        Me.ToolStripButtonDeleteRow.Size = New System.Drawing.Size(84, 40)
+        Me.ToolStripButtonDeleteRow.Text = "Zeile löschen"
+        Me.ToolStripButtonDeleteRow.ToolTipText = "Löscht die aktuelle Zeile (Entf bei markierter Zeile)."
         '
         'ToolStripSeparator1
         '
@@ -154,6 +163,7 @@ Partial Class frmWageBookings
     Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
     Friend WithEvents ToolStripButtonSetFilter As ToolStripButton
     Friend WithEvents ToolStripButtonRemoveFilter As ToolStripButton
+    Friend WithEvents ToolStripButtonDeleteRow As ToolStripButton
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents ToolStripButtonToExcel As ToolStripButton
     Friend WithEvents ToolStripSeparator3 As ToolStripSeparator

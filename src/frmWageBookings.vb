@@ -136,6 +136,21 @@ Friend Class frmWageBookings
         clsUniversal.ShowDataErrors(DataGridview1, e)
     End Sub
 
+    Private Sub ToolStripButtonDeleteRow_Click(sender As Object, e As EventArgs) Handles ToolStripButtonDeleteRow.Click
+        ' The view reports the deletion while the row is still counted in its table.
+        If clsUniversal.DeleteGridRow(DataGridview1) Then RefreshCounts()
+    End Sub
+
+    ''' <summary>
+    ''' Delete on a selected row deletes it as the grid would, whose own deleting fails under Mono.
+    ''' </summary>
+    Private Sub frmWageBookings_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+        If e.KeyCode = Keys.Delete AndAlso DataGridview1.Focused AndAlso DataGridview1.SelectedRows.Count > 0 Then
+            e.Handled = True
+            ToolStripButtonDeleteRow_Click(Nothing, Nothing)
+        End If
+    End Sub
+
     Private Sub ToolStripButtonSetFilter_Click(sender As Object, e As EventArgs) Handles ToolStripButtonSetFilter.Click
         DataGridview1.EndEdit()
         _WageBookings.SetHoldInView()

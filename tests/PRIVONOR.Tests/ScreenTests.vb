@@ -91,6 +91,32 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub CostCenterMappings_CurrentRowDeleted_LeavesGridAndTable_RowChecksGoOn()
+        With _Data.tabCostCenterMappings
+            .AddtabCostCenterMappingsRow("kst10", 10, False, 0, 0, False)
+            .AddtabCostCenterMappingsRow("kst20", 20, False, 0, 0, False)
+            .AddtabCostCenterMappingsRow("kst30", 30, False, 0, 0, False)
+            .AcceptChanges()
+        End With
+        Dim Screen As frmCostCenterMappings = OpenScreen(Of frmCostCenterMappings)(_Converter.Session)
+        Dim Grid As DataGridView = Screen.DataGridview1
+        Dim Messages As List(Of Integer) = RecordMessages()
+
+        Grid.CurrentCell = Grid.Rows(1).Cells("CostCenterAddison")
+        Screen.ToolStripButtonDeleteRow.PerformClick()
+
+        ' Under Mono the grid kept a blank row when the row check ran on the row being removed.
+        Assert.Equal({"kst10", "kst30"}, Shown(Grid, "CostCenterOrigin"))
+        Assert.Equal(1, Grid.CurrentCell.RowIndex)
+        Assert.Equal({"kst10", "kst30"}, _Data.tabCostCenterMappings.Select(Function(R) R.CostCenterOrigin))
+        Assert.Empty(Messages)
+
+        ' The duplicate check reads the whole table, which holds no deleted row.
+        Edit(Grid, 1, "CostCenterOrigin", "KST10")
+        Assert.Equal({796}, Messages)
+    End Sub
+
+    <Fact>
     Public Sub WageBookings_FiltersCombine_ShowSourceFile_LANoWithoutAmountIsMarked_Counts()
         With _Data.tabWageBookings
             .AddtabWageBookingsRow(1001, "Max Muster", False, 100, 50D, 0D, 0D, 12, "", "/m/Januar.xlsx", "Januar.xlsx", "Max1", 1, 2024, False, False)
