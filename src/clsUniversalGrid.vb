@@ -42,6 +42,7 @@ Partial Friend Class clsUniversal
         fc.Name = FieldName
         fc.DataPropertyName = FieldName
         fc.HeaderText = HeaderText
+        fc.ValueType = FieldType
         fc.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         If Width > 0 Then fc.Width = Width
         fc.Visible = Width > 0
@@ -64,7 +65,7 @@ Partial Friend Class clsUniversal
     End Sub
 
     ''' <summary>
-    ''' Removes the data row of the current grid row from its table for good (so the checks and
+    ''' Removes the data row of the selected (else the current) grid row from its table for good (so the checks and
     ''' counts that read the whole table meet no deleted row) and makes the cell of the same column
     ''' in the row that takes its place the current one; False without such a row. Stands in for
     ''' the grid's own deleting: Mono's grid moves the current cell off a row it removes while the
@@ -72,10 +73,12 @@ Partial Friend Class clsUniversal
     ''' caught by the view, left the removal half done with a blank row in the grid.
     ''' </summary>
     Friend Shared Function DeleteGridRow(Grid As DataGridView) As Boolean
-        If Grid.CurrentRow Is Nothing OrElse Not TypeOf Grid.CurrentRow.DataBoundItem Is DataRowView Then Return False
-        Dim Row As DataRow = CType(Grid.CurrentRow.DataBoundItem, DataRowView).Row
-        Dim RowIndex As Integer = Grid.CurrentCell.RowIndex
-        Dim ColumnIndex As Integer = Grid.CurrentCell.ColumnIndex
+        ' A row marked by its header goes before the current one.
+        Dim gRow As DataGridViewRow = If(Grid.SelectedRows.Count > 0, Grid.SelectedRows(0), Grid.CurrentRow)
+        If gRow Is Nothing OrElse Not TypeOf gRow.DataBoundItem Is DataRowView Then Return False
+        Dim Row As DataRow = CType(gRow.DataBoundItem, DataRowView).Row
+        Dim RowIndex As Integer = gRow.Index
+        Dim ColumnIndex As Integer = If(Grid.CurrentCell Is Nothing, Grid.Columns.GetFirstColumn(DataGridViewElementStates.Visible).Index, Grid.CurrentCell.ColumnIndex)
 
         ' The row is left before it goes, so no row check runs on it; an edit in it is dropped.
         Grid.CancelEdit()

@@ -43,6 +43,7 @@ Partial Class frmWageBookings
         'ToolStrip1
         '
         Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(36, 36)
+        Me.ToolStrip1.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.Flow
         Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabelSourceFile, Me.ToolStripComboBoxSourceFile, Me.ToolStripLabelPeriod, Me.ToolStripComboBoxPeriod, Me.ToolStripSeparator2, Me.ToolStripButtonSetFilter, Me.ToolStripButtonRemoveFilter, Me.ToolStripButtonDeleteRow, Me.ToolStripSeparator1, Me.ToolStripButtonToExcel, Me.ToolStripSeparator3, Me.ToolStripLabelCounts})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
@@ -60,7 +61,7 @@ Partial Class frmWageBookings
         '
         Me.ToolStripComboBoxSourceFile.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ToolStripComboBoxSourceFile.Name = "ToolStripComboBoxSourceFile"
-        Me.ToolStripComboBoxSourceFile.Size = New System.Drawing.Size(250, 43)
+        Me.ToolStripComboBoxSourceFile.Size = New System.Drawing.Size(160, 43)
         '
         'ToolStripLabelPeriod
         '
@@ -72,7 +73,7 @@ Partial Class frmWageBookings
         '
         Me.ToolStripComboBoxPeriod.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ToolStripComboBoxPeriod.Name = "ToolStripComboBoxPeriod"
-        Me.ToolStripComboBoxPeriod.Size = New System.Drawing.Size(100, 43)
+        Me.ToolStripComboBoxPeriod.Size = New System.Drawing.Size(80, 43)
         '
         'ToolStripSeparator2
         '
