@@ -153,4 +153,22 @@ Public Class ScreenTests
         Assert.Equal(4, Shown(Grid, "SourceWorksheet").Length)
     End Sub
 
+    <Fact>
+    Public Sub CostCenterMappings_NachExcel_ShowsTheVisibleColumnsInExcel()
+        _Data.tabCostCenterMappings.AddtabCostCenterMappingsRow("kst10", 10, False, 0, 0, False)
+        Dim Screen As frmCostCenterMappings = OpenScreen(Of frmCostCenterMappings)(_Converter.Session)
+        Dim Messages As List(Of Integer) = RecordMessages()
+        Dim Output As New IO.StringWriter
+        Dim StandardOutput As IO.TextWriter = Console.Out
+        Console.SetOut(Output)
+        Try
+            Screen.ToolStripButtonToExcel.PerformClick()
+        Finally
+            Console.SetOut(StandardOutput)
+        End Try
+
+        Assert.Empty(Messages)
+        Assert.Contains("kst10" & vbTab & "10", Output.ToString)
+    End Sub
+
 End Class
