@@ -155,7 +155,7 @@ Partial Class frmConverterManager
         Me.SplitContainer1.Panel1.Controls.Add(Me.tvMain)
         Me.SplitContainer1.Panel1.Controls.Add(Me.lstMandates)
         Me.SplitContainer1.Size = New System.Drawing.Size(1000, 594)
-        Me.SplitContainer1.SplitterDistance = 230
+        Me.SplitContainer1.SplitterDistance = 170
         Me.SplitContainer1.TabIndex = 1
         '
         'tvMain
@@ -169,7 +169,7 @@ Partial Class frmConverterManager
         Me.lstMandates.Dock = System.Windows.Forms.DockStyle.Top
         Me.lstMandates.IntegralHeight = False
         Me.lstMandates.Name = "lstMandates"
-        Me.lstMandates.Size = New System.Drawing.Size(230, 150)
+        Me.lstMandates.Size = New System.Drawing.Size(170, 150)
         Me.lstMandates.TabIndex = 0
         '
         'frmConverterManager
