@@ -5,7 +5,9 @@
 '   </Messages>
 ' Type is one of Information, Warning, Error, Question.
 Imports System.Collections.Generic
+Imports System.Drawing
 Imports System.Text.RegularExpressions
+Imports System.Windows.Forms
 Imports System.Xml
 Imports Microsoft.VisualBasic
 
@@ -93,7 +95,39 @@ Namespace ixnoviaUniversal
             If Messenger.AnswerForTests IsNot Nothing Then
                 Return Messenger.AnswerForTests.Invoke(_ID, Formatted)
             End If
-            Return MsgBox(Formatted, _Style, _Title)
+            Return ShowBox(Formatted, _Style, _Title)
+        End Function
+
+        ''' <summary>
+        ''' A plain modal box in place of MsgBox (Mono's message box throws on some typed letters such as "i"):
+        ''' the style's icon, the text and OK or Ja/Nein; returns the answer as MsgBox would.
+        ''' </summary>
+        Private Shared Function ShowBox(ByVal Text As String, ByVal Style As MsgBoxStyle, ByVal Title As String) As MsgBoxResult
+            Dim Icon As Icon = SystemIcons.Information
+            Select Case Style And (MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.Exclamation)
+                Case MsgBoxStyle.Critical : Icon = SystemIcons.Error
+                Case MsgBoxStyle.Question : Icon = SystemIcons.Question
+                Case MsgBoxStyle.Exclamation : Icon = SystemIcons.Warning
+            End Select
+            Using Box As New Form With {.Text = Title, .FormBorderStyle = FormBorderStyle.FixedDialog, .ControlBox = False, .ShowInTaskbar = False,
+                                        .StartPosition = FormStartPosition.CenterScreen, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink}
+                Dim Table As New TableLayoutPanel With {.AutoSize = True, .ColumnCount = 2, .Padding = New Padding(10)}
+                Table.Controls.Add(New PictureBox With {.Image = Icon.ToBitmap, .SizeMode = PictureBoxSizeMode.AutoSize}, 0, 0)
+                Table.Controls.Add(New Label With {.Text = Text, .AutoSize = True, .MaximumSize = New Size(600, 0), .Margin = New Padding(10, 8, 3, 12)}, 1, 0)
+                Dim Buttons As New FlowLayoutPanel With {.AutoSize = True, .Anchor = AnchorStyles.None}
+                Table.Controls.Add(Buttons, 0, 1)
+                Table.SetColumnSpan(Buttons, 2)
+                If (Style And MsgBoxStyle.YesNo) = MsgBoxStyle.YesNo Then
+                    Buttons.Controls.Add(New Button With {.Text = "Ja", .DialogResult = DialogResult.Yes})
+                    Buttons.Controls.Add(New Button With {.Text = "Nein", .DialogResult = DialogResult.No})
+                Else
+                    Buttons.Controls.Add(New Button With {.Text = "OK", .DialogResult = DialogResult.OK})
+                End If
+                Box.AcceptButton = Buttons.Controls(0)
+                Box.CancelButton = Buttons.Controls(Buttons.Controls.Count - 1)
+                Box.Controls.Add(Table)
+                Return Box.ShowDialog()
+            End Using
         End Function
 
     End Class
