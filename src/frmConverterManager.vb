@@ -32,6 +32,8 @@ Friend Class frmConverterManager
     End Sub
 
     Private Sub frmConverterManager_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        ' The shown form is hidden first: a hidden settings screen checks no fields while it goes.
+        Panel2Clear()
         tvMain.Unload()
         _Converter.Save(False, True)
     End Sub

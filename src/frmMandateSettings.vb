@@ -92,7 +92,10 @@ Friend Class frmMandateSettings
     Dim IsValid As Boolean = True
     If sender IsNot Nothing AndAlso TypeOf sender Is Control Then
       ' A MessageID other than -1 counts as a failed check.
+      ' No field is checked again while the message is open (Mono raises Validating when it takes the focus).
+      _DoValidateEvents = False
       If _MandateSettings.Validate(DirectCast(sender, Control), _ErrorProvider, True).MessageID <> -1 Then IsValid = False
+      _DoValidateEvents = True
     End If 
     Return IsValid
   End Function
