@@ -5,16 +5,17 @@ Imports ixnoviaUniversal
 Partial Friend Class clsUniversal
 
     ''' <summary>
-    ''' Binds the grid to the view without generated columns; AddGridColumn adds them afterwards.
+    ''' Binds the grid to the view without generated columns; AddGridColumn adds them afterwards. New rows
+    ''' come from AddGridRow, not from the grid's own new row.
     ''' </summary>
-    Friend Shared Sub BindGrid(Grid As DataGridView, View As DataView, AllowUserToAddRows As Boolean)
+    Friend Shared Sub BindGrid(Grid As DataGridView, View As DataView)
         With Grid
             .AutoGenerateColumns = False
             .DataSource = View
             .Columns.Clear()
             .MultiSelect = False
             .RowTemplate.MinimumHeight = 25
-            .AllowUserToAddRows = AllowUserToAddRows
+            .AllowUserToAddRows = False
             .AllowUserToDeleteRows = True
             .ShowRowErrors = True
             .ShowCellErrors = True

@@ -31,7 +31,7 @@ Friend Class frmCostCenterMappings
         _CostCenterMappingsView.Sort = ""
         ' New rows come from "Neue Zeile" (AddGridRow) with the defaults of the table's columns
         ' (see clsCostCenterMappings.New).
-        clsUniversal.BindGrid(DataGridview1, _CostCenterMappingsView, False)
+        clsUniversal.BindGrid(DataGridview1, _CostCenterMappingsView)
 
         clsUniversal.AddGridColumn(DataGridview1, "CostCenterMappingID", "Nr.", 0)
         clsUniversal.AddGridColumn(DataGridview1, "CostCenterOrigin", "Kostenstelle Ursprung", 150)

@@ -31,7 +31,7 @@ Friend Class frmPersonalNoMappings
         _PersonalNoMappingsView.Sort = ""
         ' New rows come from "Neue Zeile" (AddGridRow) with the defaults of the table's columns
         ' (see clsPersonalNoMappings.New).
-        clsUniversal.BindGrid(DataGridview1, _PersonalNoMappingsView, False)
+        clsUniversal.BindGrid(DataGridview1, _PersonalNoMappingsView)
 
         clsUniversal.AddGridColumn(DataGridview1, "PersonalNoMappingID", "Nr.", 0)
         clsUniversal.AddGridColumn(DataGridview1, "PersonalNoOrigin", "Pers.-Nr. Ursprung", 120)

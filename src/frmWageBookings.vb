@@ -29,7 +29,7 @@ Friend Class frmWageBookings
     Private Sub SetDataBindings()
         _WageBookingsView = _WageBookings.WageBookingsView("")
         ' Bookings come from the import only, so the grid adds no rows.
-        clsUniversal.BindGrid(DataGridview1, _WageBookingsView, False)
+        clsUniversal.BindGrid(DataGridview1, _WageBookingsView)
 
         clsUniversal.AddGridColumn(DataGridview1, "WageBookingID", "Nr.", 0)
         clsUniversal.AddGridColumn(DataGridview1, "PeriodMonth", "Monat", 50)
