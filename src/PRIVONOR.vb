@@ -308,7 +308,7 @@ Friend Class clsCostCenterMappings
             ' lookup treats year 0 as earlier than every period.
             .ZeroAllowed = True 'ValidFromYear = 0 for Validity
             .LowerBound = 2013
-            .UpperBound = 2025
+            .UpperBound = 2030
         End With
 
     End Sub 'New
@@ -358,10 +358,9 @@ Friend Class clsCostCenterMappings
             If tmp.Count > 0 Then
                 'Nur dann CostCenterMapping = tmp(0), wenn für den Monat und das Jahr kein Mapping vorhanden ist. Sonst letztes Mapping aus tmp nehmen!//////////////////////////////
                 CostCenterMapping = tmp(0)
-                ' If the earliest candidate has a zero year or month (the 0/0 entry), that
-                ' entry is used even when dated entries also qualify. Otherwise the last
-                ' candidate, the latest start, wins: 2021/1 in the example above.
-                If CostCenterMapping.ValidFromYear <> 0 And CostCenterMapping.ValidFromMonth <> 0 Then
+                ' The last candidate, the latest start, wins: 2021/1 in the example above. The
+                ' 0/0 entry sorts first, so it is used only when no dated entry qualifies.
+                If tmp.Count > 1 Then
                     CostCenterMapping = tmp(tmp.Count - 1)
                 End If
 
@@ -647,6 +646,7 @@ Friend Class clsCostCenterMappings
                 ' Trim and ToLower, and the same month and year give 796.
                 lstCostCenterMapping = (From CurrentMapping As dtsSession.tabCostCenterMappingsRow _
                         In _Session.DataSet.tabCostCenterMappings _
+                     Where CurrentMapping.RowState <> DataRowState.Deleted _
                      Where CurrentMapping.CostCenterMappingID <> cntCostCenterMappingID _
                      And CurrentMapping.CostCenterOrigin.Trim.ToLower = strCostCenterOrigin _
                      And CurrentMapping.ValidFromMonth = ValidFromMonth _

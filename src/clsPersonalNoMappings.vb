@@ -62,7 +62,7 @@ Friend Class clsPersonalNoMappings
          .EmptyAllowed = False
          .ZeroAllowed = True
          .LowerBound = 2013
-         .UpperBound = 2025
+         .UpperBound = 2030
       End With
   End Sub
 #End Region
@@ -116,7 +116,7 @@ Friend Class clsPersonalNoMappings
       ' Keeps mappings for the trimmed origin number that already apply in the period: same year
       ' with ValidFromMonth up to PeriodMonth, or any earlier year. For period 3/2020, rows dated
       ' 5/2019 and 2/2020 match and 4/2020 does not. A 0/0 row matches every positive PeriodYear
-      ' and sorts first.
+      ' and sorts first, so it is used only when no dated mapping applies.
       Dim Mapping = (From CurrentPersonalNoMapping In _Session.DataSet.tabPersonalNoMappings
                     Where CurrentPersonalNoMapping.PersonalNoOrigin.Trim = PersonalNoOrigin _
                     And (CurrentPersonalNoMapping.ValidFromYear = PeriodYear And CurrentPersonalNoMapping.ValidFromMonth <= PeriodMonth _
@@ -127,10 +127,8 @@ Friend Class clsPersonalNoMappings
         Dim PersonalNoFound As Boolean = False
         If Not Mapping Is Nothing AndAlso Mapping.Count > 0 Then
             Dim PersonalNoMapping As dtsSession.tabPersonalNoMappingsRow = Mapping(0)
-            ' When the oldest match has both ValidFromYear and ValidFromMonth set, the newest
-            ' applicable mapping (the last after sorting) is used. When either of them is 0, the
-            ' oldest match is kept.
-            If PersonalNoMapping.ValidFromYear <> 0 And PersonalNoMapping.ValidFromMonth <> 0 Then PersonalNoMapping = Mapping(Mapping.Count - 1)
+            ' The newest applicable mapping (the last after sorting) is used.
+            If Mapping.Count > 1 Then PersonalNoMapping = Mapping(Mapping.Count - 1)
             Result.Success = True
             Result.Added = False
             Result.PersonalNoAddison = PersonalNoMapping.PersonalNoAddison
@@ -355,9 +353,10 @@ Friend Class clsPersonalNoMappings
             Dim PersonalNoOrigin As String = dgr.Cells("PersonalNoOrigin").EditedFormattedValue.ToString.Trim.ToLower
 
             ' Duplicate key is the trimmed, lower-cased origin number plus ValidFromMonth and
-            ' ValidFromYear, so " a1" and "A1" in the same period clash.
+            ' ValidFromYear, so " a1" and "A1" in the same period clash. Deleted rows are skipped.
             Dim Mapping = (From CurrentMapping As dtsSession.tabPersonalNoMappingsRow _
                        In _Session.DataSet.tabPersonalNoMappings _
+                       Where CurrentMapping.RowState <> DataRowState.Deleted _
                        Where Not CurrentMapping.PersonalNoMappingID = PersonalNoMappingID _
                        And CurrentMapping.PersonalNoOrigin.Trim.ToLower = PersonalNoOrigin _
                        And CurrentMapping.ValidFromMonth = CurrentPeriodMonth _

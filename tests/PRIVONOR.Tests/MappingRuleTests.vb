@@ -21,9 +21,10 @@ Public Class MappingRuleTests
                          Return String.Join(" ", R.Success, R.Added, R.PersonalNoAddison, R.Ignore, R.IsTemporaryCoworker)
                      End Function
 
-        ' The latest entry not after the period; a 0/0 entry is kept even when dated ones apply.
+        ' The latest entry not after the period; the 0/0 entry only when no dated one applies.
         Assert.Equal("True False 202 False False", Lookup(3, 2020, " 55 ", "Erika Muster"))
-        Assert.Equal("True False 100 False True", Lookup(6, 2021, "1234", "Max Muster"))
+        Assert.Equal("True False 150 False False", Lookup(6, 2021, "1234", "Max Muster"))
+        Assert.Equal("True False 100 False True", Lookup(12, 2019, "1234", "Max Muster"))
         ' Found without an Addison number: not successful, and nothing is added.
         Assert.Equal("False False 0 True False", Lookup(3, 2020, "77", "Hans Meier"))
         Assert.Empty(Log("Lohn.XLSX", "Max"))
@@ -57,7 +58,8 @@ Public Class MappingRuleTests
                          Return String.Join(" ", R.Success, R.Added, R.CostCenterAddison, R.Ignore)
                      End Function
 
-        Assert.Equal("True False 10 False", Lookup(6, 2021, " Kst 10 "))
+        Assert.Equal("True False 11 False", Lookup(6, 2021, " Kst 10 "))
+        Assert.Equal("True False 10 False", Lookup(12, 2019, " Kst 10 "))
         Assert.Equal("True False 22 False", Lookup(6, 2021, "20"))
         Assert.Equal("False True 0 False", Lookup(2, 2020, "20"))
         Assert.Equal("False True 0 False", Lookup(5, 2024, "Nord 5"))
@@ -81,18 +83,19 @@ Public Class MappingRuleTests
             .AddtabPersonalNoMappingsRow("d4", 0, "Dora", False, False, 0, 0, False)
             .AddtabPersonalNoMappingsRow("e5", 506, " ", False, False, 0, 0, False)
             .AddtabPersonalNoMappingsRow("f6", 507, "Fritz", False, False, 13, 2012, False)
+            .AddtabPersonalNoMappingsRow("g7", 508, "Gina", False, False, 1, 2030, False)
         End With
 
         Assert.Equal(790, Session.PersonalNoMappings.Validate(clsConverterBase.ValdiationLevels.Save).MessageID)
 
         Dim IDs As Integer() = {789, 790, 791, 793, 808, 809, 810}
         Assert.Equal({"ValidFromMonth=791|790", "ValidFromMonth=791|790", "|", "ValidFromMonth=810|790", "PersonalNoAddison=789|790",
-                      "CoworkerName=793|790", "ValidFromMonth=808,ValidFromYear=809|790"},
+                      "CoworkerName=793|790", "ValidFromMonth=808,ValidFromYear=809|790", "|"},
                      From M In Session.DataSet.tabPersonalNoMappings Select Marks(M, IDs))
 
         ' Holding in view also commits the pending rows.
         Session.PersonalNoMappings.SetHoldInView()
-        Assert.Equal({True, True, False, True, True, True, True}, From M In Session.DataSet.tabPersonalNoMappings Select M.HoldInView)
+        Assert.Equal({True, True, False, True, True, True, True, False}, From M In Session.DataSet.tabPersonalNoMappings Select M.HoldInView)
         Assert.All(Session.DataSet.tabPersonalNoMappings, Sub(M) Assert.Equal(DataRowState.Unchanged, M.RowState))
         Session.PersonalNoMappings.ResetHoldInView()
         Assert.DoesNotContain(Session.DataSet.tabPersonalNoMappings, Function(M) M.HoldInView)
@@ -128,7 +131,7 @@ Public Class MappingRuleTests
             .AddtabCostCenterMappingsRow("k4", 4, False, 5, 0, False)
             .AddtabCostCenterMappingsRow("k5", 0, False, 0, 0, False)
             .AddtabCostCenterMappingsRow(" ", 6, False, 0, 0, False)
-            .AddtabCostCenterMappingsRow("k7", 7, False, 1, 2024, False)
+            .AddtabCostCenterMappingsRow("k7", 7, False, 1, 2030, False)
         End With
 
         Assert.Equal(795, Session.CostCenterMappings.Validate(clsConverterBase.ValdiationLevels.Save).MessageID)
