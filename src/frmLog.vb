@@ -199,7 +199,7 @@ Friend Class frmLog
         ' The enum members are turned into their integer values because the LogType column holds
         ' numbers; the grid only shows them as text through CellFormatting. Setting RowFilter
         ' replaces any earlier filter.
-        NewFilter = "LogType=" + Convert.ToInt32(clsLog.LogTypeID.Info).ToString + " OR " + " LogType=" + Convert.ToInt32(clsLog.LogTypeID.Warning).ToString + " AND Done=False"
+        NewFilter = "(LogType=" + Convert.ToInt32(clsLog.LogTypeID.Warning).ToString + " OR " + " LogType=" + Convert.ToInt32(clsLog.LogTypeID.Failure).ToString + ") AND Done=False"
         _LogView.RowFilter = NewFilter
 
     End Sub

@@ -19,19 +19,20 @@ Public Class LogScreenTests
     End Function
 
     <Fact>
-    Public Sub FilterShowsOpenInformationAndWarnings_RemoveShowsAll()
+    Public Sub FilterShowsOpenWarningsAndFailures_RemoveShowsAll()
         _Log.AddLogEntry(clsLog.LogTypeID.Info, "Import gestartet", "", "", "")
         _Log.AddLogEntry(clsLog.LogTypeID.Warning, "offen", "/m/Januar.xlsx", "Januar.xlsx", "Meier")
         _Log.AddLogEntry(clsLog.LogTypeID.Warning, "erledigt", "/m/Februar.xlsx", "Februar.xlsx", "Meier")
         _Log.AddLogEntry(clsLog.LogTypeID.Failure, "Fehler", "/m/Januar.xlsx", "Januar.xlsx", "Schulz")
+        _Log.AddLogEntry(clsLog.LogTypeID.Failure, "Fehler erledigt", "/m/Februar.xlsx", "Februar.xlsx", "Schulz")
         _Log.SetDone("/m/Februar.xlsx")
         Dim Screen As frmLog = Open()
 
         Screen.ToolStripButtonSetFilter.PerformClick()
-        Assert.Equal({"Import gestartet", "offen"}, ShownEntries(Screen))
+        Assert.Equal({"offen", "Fehler"}, ShownEntries(Screen))
 
         Screen.ToolStripButtonRemoveFilter.PerformClick()
-        Assert.Equal({"Import gestartet", "offen", "erledigt", "Fehler"}, ShownEntries(Screen))
+        Assert.Equal({"Import gestartet", "offen", "erledigt", "Fehler", "Fehler erledigt"}, ShownEntries(Screen))
     End Sub
 
     <Fact>
