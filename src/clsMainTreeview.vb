@@ -51,6 +51,15 @@ Friend Class clsMainTreeview
             'Set Session
             _Session = Session
 
+            'Save form of selected node
+            If SelectedNode IsNot Nothing AndAlso TypeOf (SelectedNode.Tag) Is clsNodeTagInfo Then
+                Dim TagInfo As clsNodeTagInfo = CType(SelectedNode.Tag, clsNodeTagInfo)
+                If TagInfo.Form IsNot Nothing Then
+                    SelectedFormAtStart = TagInfo.Form.Name
+                    If TagInfo.Form.ActiveControl IsNot Nothing Then SelectedControlAtStart = TagInfo.Form.ActiveControl.Name
+                End If
+            End If
+
             ' Disposes the forms of the previous build and clears all nodes before new ones are
             ' created.
             RemoveForms(Nothing)
@@ -64,15 +73,6 @@ Friend Class clsMainTreeview
         End If
 
         If DoContinue Then
-
-            'Save form of selected node
-            If SelectedNode IsNot Nothing AndAlso TypeOf (SelectedNode.Tag) Is clsNodeTagInfo Then
-                Dim TagInfo As clsNodeTagInfo = CType(SelectedNode.Tag, clsNodeTagInfo)
-                If TagInfo.Form IsNot Nothing Then
-                    SelectedFormAtStart = TagInfo.Form.Name
-                    If TagInfo.Form.ActiveControl IsNot Nothing Then SelectedControlAtStart = TagInfo.Form.ActiveControl.Name
-                End If
-            End If
 
 
             'Build hierarchy of nodes depending on number of nodes
@@ -91,7 +91,7 @@ Friend Class clsMainTreeview
 
             Dim ProtocolNode As New TreeNode("Protokoll")
             ProtocolNode.Text = "Protokoll"
-            ProtocolNode.Tag = New clsNodeTagInfo("Protokoll", clsNodeTagInfo.NodeTypes.Protocol, _Session.WageBookings, New frmLog(_Session.Log))
+            ProtocolNode.Tag = New clsNodeTagInfo("Protokoll", clsNodeTagInfo.NodeTypes.Protocol, _Session.Log, New frmLog(_Session.Log))
             ProtocolNode.EnsureVisible()
             MyBase.Nodes.Add(ProtocolNode)
 
@@ -123,12 +123,12 @@ Friend Class clsMainTreeview
                     MyBase.SelectedNode = NodeX
                     Dim TagInfo As clsNodeTagInfo = CType(SelectedNode.Tag, clsNodeTagInfo)
                     If Not SelectedControlAtStart = "" Then
-                        ' The Controls string indexer searches only direct children of the form
-                        ' and returns Nothing if no match is found. The saved control must
-                        ' therefore sit directly on the form.
-                        Dim Ctrl As Control = TagInfo.Form.Controls(SelectedControlAtStart)
-                        Ctrl.Focus()
-                        Ctrl.Select()
+                        ' The saved control is searched in all containers of the form.
+                        Dim Found() As Control = TagInfo.Form.Controls.Find(SelectedControlAtStart, True)
+                        If Found.Length > 0 Then
+                            Found(0).Focus()
+                            Found(0).Select()
+                        End If
                     End If
                 End If
             End If

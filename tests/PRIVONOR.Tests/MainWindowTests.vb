@@ -107,6 +107,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub AnotherMandateOpensOnTheScreenThatWasSelected()
+        _Folder = TestEnvironment.NewDataFolder()
+        Start()
+        _Form.mnuNewMandate.PerformClick()
+        _Form.tvMain.SelectedNode = _Form.tvMain.Nodes(3)
+        Dim Before As Form = CType(_Form.tvMain.SelectedNode.Tag, clsMainTreeview.clsNodeTagInfo).Form
+
+        _Form.mnuNewMandate.PerformClick()
+
+        Assert.Equal("Einstellungen", _Form.tvMain.SelectedNode.Text)
+        Dim After As Form = CType(_Form.tvMain.SelectedNode.Tag, clsMainTreeview.clsNodeTagInfo).Form
+        Assert.NotSame(Before, After)
+        Assert.Same(After, _Form.SplitContainer1.Panel2.Controls(0))
+    End Sub
+
+    <Fact>
     Public Sub ImportFillsBookingsAndLogAndReportsFailuresAndWarnings()
         Dim Session As clsSession = PreparedSession()
         ' A second workbook whose sheet has no period fails.
