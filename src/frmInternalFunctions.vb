@@ -63,6 +63,10 @@ Friend Class frmInternalFunctions
 
         ' Numbers rows from 1 in the table's current row order. AcceptChanges on each row leaves
         ' the new numbers unmarked as modifications. An empty table changes nothing.
+        If _Session Is Nothing Then
+            _Converter.Messenger.Message(765).Show()
+            Exit Sub
+        End If
         For Each myRow As dtsSession.tabPersonalNoMappingsRow In _Session.DataSet.tabPersonalNoMappings
 
             myCounter += 1
@@ -80,6 +84,10 @@ Friend Class frmInternalFunctions
 
         ' Same numbering as for personnel numbers: from 1, in row order, with changes accepted per
         ' row.
+        If _Session Is Nothing Then
+            _Converter.Messenger.Message(765).Show()
+            Exit Sub
+        End If
         For Each myRow As dtsSession.tabCostCenterMappingsRow In _Session.DataSet.tabCostCenterMappings
 
             myCounter += 1

@@ -35,12 +35,14 @@ Friend Class frmInternalTables
     Private _DataSetToShow As DataSet = Nothing
     Private Sub frmInternalTables_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         _HasShown = True
+        ' Shows the table that the constructor's binding selected.
+        ToolStripComboBoxTables_SelectedIndexChanged(Nothing, Nothing)
     End Sub
     Private _HasShown As Boolean = False
 
     ''' <summary>
     ''' Selection changes before the form is shown are ignored, including the one raised by binding
-    ''' the list in the constructor.
+    ''' the list in the constructor; Shown then shows that selection.
     ''' </summary>
     Private Sub ToolStripComboBoxTables_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ToolStripComboBoxTables.SelectedIndexChanged
 

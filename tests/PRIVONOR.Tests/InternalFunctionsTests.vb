@@ -35,9 +35,10 @@ Public Class InternalFunctionsTests
     End Sub
 
     <Fact>
-    Public Sub ShowSessionDatasetListsItsTablesAndShowsTheChosenOne_WithoutMandate765()
+    Public Sub ShowSessionDatasetListsItsTablesShowsTheFirstThenTheChosenOne_WithoutMandate765()
         Dim Converter As clsConverterBase = NewSession()
         Dim Names As String() = Nothing
+        Dim First As Object = Nothing
         Dim Shown As Object = Nothing
         Dim Ticks As Integer = 0
         Dim Functions As frmInternalFunctions = Open(Converter)
@@ -49,11 +50,11 @@ Public Class InternalFunctionsTests
                                     Ticks += 1
                                     If Tables Is Nothing OrElse Not Tables.Visible Then Return
                                     Names = Tables.ToolStripComboBoxTables.Items.Cast(Of Object).Select(Function(N) N.ToString).ToArray
-                                    Tables.ToolStripComboBoxTables.SelectedIndex = 0
+                                    First = Tables.DataGridView1.DataSource
+                                    ' Not shown yet: try again
+                                    If First Is Nothing AndAlso Ticks < 50 Then Return
                                     Tables.ToolStripComboBoxTables.SelectedItem = "tabLog"
                                     Shown = Tables.DataGridView1.DataSource
-                                    ' A choice before the form was shown is ignored: try again
-                                    If Shown Is Nothing AndAlso Ticks < 50 Then Return
                                     Closer.Stop()
                                     Tables.Close()
                                 End Sub
@@ -62,12 +63,15 @@ Public Class InternalFunctionsTests
         Closer.Dispose()
 
         Assert.Equal(Converter.Session.DataSet.Tables.Cast(Of DataTable).Select(Function(T) T.TableName).OrderBy(Function(N) N), Names)
+        Assert.Same(Converter.Session.DataSet.Tables(Names(0)), First)
         Assert.Same(Converter.Session.DataSet.tabLog, Shown)
 
         Dim WithoutMandate As frmInternalFunctions = Open(NewConverter())
         Dim Messages As List(Of Integer) = RecordMessages()
         WithoutMandate.ButtonShowSessionDataset.PerformClick()
-        Assert.Equal({765}, Messages)
+        WithoutMandate.ButtonSetPersonalNoMappings.PerformClick()
+        WithoutMandate.ButtonSetCostCenterMappings.PerformClick()
+        Assert.Equal({765, 765, 765}, Messages)
     End Sub
 
     <Fact>
