@@ -198,7 +198,12 @@ Friend Class clsXLSReader
             Dim FileToRead As String = XLSFiles(iFile)
             Dim FileInfo As ixnoviaUniversal.Files.SplitFileNameResult = ixnoviaUniversal.Files.SplitFileName(FileToRead)
             Dim FileName As String = FileInfo.FileName & "." & FileInfo.Extension
-            Dim WorkBook As Excel.Workbook = XLSApp.Workbooks.Open(FileToRead)
+            Dim WorkBook As Excel.Workbook = Nothing
+            Try
+               WorkBook = XLSApp.Workbooks.Open(FileToRead)
+            Catch ex As Exception
+               ' A file that Excel cannot open gets the warning below, and the import goes on.
+            End Try
             If WorkBook Is Nothing Then
                XLSOK = False
                XLSProcessed = False
@@ -1369,8 +1374,8 @@ Friend Class clsXLSReader
             'Prüfen, ob die Suchrow eine Zahl enthält. Das Feld rechts darunter zeigt dann auf die Bemerkungsrow
             If .DataOK Then
                Dim SumDataCol As List(Of clsRange) = (From CurrentRange As clsRange In Ranges _
-                                                      Where CurrentRange.Column = SumDataRow(0).Column _
-                                                        And CurrentRange.Row > SumDataRow(0).Row _
+                                                      Where CurrentRange.Row = SumDataRow(0).Row _
+                                                        And CurrentRange.Column > SumDataRow(0).Column _
                                                       Order By CurrentRange.Column, CurrentRange.Row).ToList
 
                If SumDataCol Is Nothing OrElse SumDataCol.Count <= 0 Then

@@ -33,29 +33,25 @@ Public Class Workbooks
 
     ''' <summary>
     ''' Reads the values of all sheets (numbers as Double, text as String, dates as Date, booleans
-    ''' as Boolean). Returns Nothing when the file can't be read as a workbook.
+    ''' as Boolean). Throws, as Excel does, when the file can't be read as a workbook.
     ''' </summary>
     Public Function Open(FileName As String) As Workbook
         Dim Book As New Workbook(Me, FileName)
-        Try
-            Using Stream As IO.FileStream = IO.File.Open(FileName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
-                Using Reader As ExcelDataReader.IExcelDataReader = ExcelDataReader.ExcelReaderFactory.CreateReader(Stream)
-                    Do
-                        Dim Sheet As New Worksheet(Book, Reader.Name)
-                        Dim Row As Integer = 0
-                        While Reader.Read()
-                            Row += 1
-                            For Column As Integer = 1 To Reader.FieldCount
-                                Sheet.SetValue(Row, Column, Reader.GetValue(Column - 1))
-                            Next
-                        End While
-                        Book.Worksheets.Add(Sheet)
-                    Loop While Reader.NextResult()
-                End Using
+        Using Stream As IO.FileStream = IO.File.Open(FileName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+            Using Reader As ExcelDataReader.IExcelDataReader = ExcelDataReader.ExcelReaderFactory.CreateReader(Stream)
+                Do
+                    Dim Sheet As New Worksheet(Book, Reader.Name)
+                    Dim Row As Integer = 0
+                    While Reader.Read()
+                        Row += 1
+                        For Column As Integer = 1 To Reader.FieldCount
+                            Sheet.SetValue(Row, Column, Reader.GetValue(Column - 1))
+                        Next
+                    End While
+                    Book.Worksheets.Add(Sheet)
+                Loop While Reader.NextResult()
             End Using
-        Catch ex As Exception
-            Return Nothing
-        End Try
+        End Using
         _Items.Add(Book)
         Book.Activate()
         Return Book

@@ -250,6 +250,26 @@ Public Class ImportRuleTests
     End Sub
 
     <Fact>
+    Public Sub RemarksLeftBelowTheMonthSum_AreBooked()
+        AddKnownMappings()
+        ' The area starts in column B; its month sum lies below "Monatsergebnis", a remark left below that.
+        Book("Summe.XLSX", "Max", New Object(,) {
+            {"Lohnabrechnung 03/2024", "Filiale: 12 Mitte", Nothing, Nothing},
+            {"Max Muster", "Pers.Nr.: 1234", Nothing, Nothing},
+            {Nothing, "Abrechnung", Nothing, Nothing},
+            {Nothing, "Bezeichnung", "€", "Std."},
+            {Nothing, "Gehalt", 2500, Nothing},
+            {Nothing, "Monatsergebnis", Nothing, Nothing},
+            {Nothing, "Monatssumme", 2500, Nothing},
+            {Nothing, Nothing, Nothing, Nothing},
+            {"Bitte prüfen", Nothing, Nothing, Nothing}})
+
+        Assert.True(Read())
+
+        Assert.Contains("Bitte prüfen" & vbNewLine & "Abrechnungsposition: 'Bemerkung'", From B In Session.DataSet.tabWageBookings Select B.Remarks)
+    End Sub
+
+    <Fact>
     Public Sub UnknownNumbers_GetPlaceholders_AndAreBookedOnceCompleted()
         Session.DataSet.tabPersonalNoMappings.AddtabPersonalNoMappingsRow("2002", 502, "Erika Muster", False, False, 0, 0, False)
         AddWageMapping("Gehalt", 100, True)
