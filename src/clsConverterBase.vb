@@ -402,6 +402,7 @@ Friend Class clsConverterBase
                 If Not _CurrentSession Is Nothing Then
                     _CurrentSession.Dispose()
                     _CurrentSession = Nothing
+                    Session = Nothing
                 End If
                 Throw ex
             End If

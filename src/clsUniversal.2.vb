@@ -47,7 +47,7 @@ Partial Friend Class clsUniversal
                             Case "Boolean"
                                 .HorizontalAlignment = Microsoft.Office.Interop.Excel.XlHAlign.xlHAlignCenter
                             Case "Double", "Decimal"
-                                .NumberFormat = "###.###.##0,00"
+                                .NumberFormat = "#,##0.00"
                         End Select
                     End With
                     C += 1 'Zähler eine hoch

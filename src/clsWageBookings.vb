@@ -31,6 +31,7 @@ Friend Class clsWageBookings
 			.LANoColumn.DefaultValue = 0
 			.AmountColumn.DefaultValue = 0D
 			.HoursColumn.DefaultValue = 0D
+			.DaysColumn.DefaultValue = 0D
 			.CostCenterColumn.DefaultValue = 0
 
 			.RemarksColumn.DefaultValue = ""
