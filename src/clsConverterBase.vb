@@ -169,7 +169,7 @@ Friend Class clsConverterBase
         ' Reached only when Load and AutoBackUp succeeded. Save writes nothing until this flag is
         ' set. MANDATEIDNONE (-1) announces that no mandate is open yet.
         _IsInitialized = True
-        RaiseEvent SessionChanged(-1)
+        RaiseEvent SessionChanged(MANDATEIDNONE)
     End Sub
 #End Region
 
