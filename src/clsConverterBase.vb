@@ -537,7 +537,7 @@ Friend Class clsConverterBase
 
     Public ReadOnly Property ProductName As String Implements IdekodiSplashScreen.ProductName
         Get
-            Return Convert.ToString("DK 10144-1")
+            Return "DK 10144-1"
         End Get
     End Property
 
@@ -558,7 +558,7 @@ Friend Class clsConverterBase
 
     Public ReadOnly Property SerialNo As String Implements IdekodiSplashScreen.SerialNo
         Get
-            Return Convert.ToString("030521")
+            Return "030521"
         End Get
     End Property
 
