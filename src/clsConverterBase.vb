@@ -456,11 +456,6 @@ Friend Class clsConverterBase
 
         If OkToWrite Then
 
-            If Session IsNot Nothing Then
-                Dim x As Integer
-                x = Session.MandateID
-            End If
-
             ' XML Speichern
             _XMLDBManager.Save(Emergency)
 
