@@ -344,7 +344,7 @@ Friend Class clsConverterBase
 
     Friend Sub CreateNewSession(MandateID As Integer)
         Dim NewSession As clsSession = Nothing
-        Dim LoadData As Boolean = True
+        Dim EnableProgressForms As Boolean = True
 
         ' Es wurde ein Mandant ausgewählt
         ' Vorherige Session abschliessen
@@ -356,10 +356,10 @@ Friend Class clsConverterBase
             ' point.
             If Not Session Is Nothing Then
                 Session.EnableProgressForms = False
-                LoadData = False
+                EnableProgressForms = False
             End If
             ' neue Session anlegen
-            NewSession = New clsSession(Me, REGISTRYPATH, MandateID, LoadData)
+            NewSession = New clsSession(Me, REGISTRYPATH, MandateID, EnableProgressForms)
 
             If Not Session Is Nothing Then
                 Session.Save(False)
