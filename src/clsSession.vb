@@ -13,7 +13,7 @@ Friend Class clsSession
     Private _PersonalNoMappings As clsPersonalNoMappings = Nothing
     Private _CostCenterMappings As clsCostCenterMappings = Nothing
     Private _WageBookings As clsWageBookings = Nothing
-    Private _XlSReader As clsXLSReader = Nothing
+    Private _XLSReader As clsXLSReader = Nothing
     Private _AddisonWriter As clsAddisonWriter = Nothing
     Private _Archivar As clsArchivar = Nothing
 
@@ -196,10 +196,10 @@ Friend Class clsSession
 
     Friend ReadOnly Property XLSReader() As clsXLSReader
         Get
-            If _DisposedValue = False AndAlso _XlSReader Is Nothing Then
-                _XlSReader = New clsXLSReader(Me)
+            If _DisposedValue = False AndAlso _XLSReader Is Nothing Then
+                _XLSReader = New clsXLSReader(Me)
             End If
-            Return _XlSReader
+            Return _XLSReader
         End Get
     End Property
 
@@ -591,7 +591,7 @@ Friend Class clsSession
                 If _CostCenterMappings IsNot Nothing Then _CostCenterMappings = Nothing
                 If _WageBookings IsNot Nothing Then _WageBookings = Nothing
 
-                If _XlSReader IsNot Nothing Then _XlSReader = Nothing
+                If _XLSReader IsNot Nothing Then _XLSReader = Nothing
                 If _AddisonWriter IsNot Nothing Then _AddisonWriter = Nothing
 
                 If _Archivar IsNot Nothing Then _Archivar = Nothing
