@@ -340,13 +340,13 @@ Friend Class clsCostCenterMappings
         tmpCostCenterOrigin = tmpCostCenterOrigin.Trim.ToLower.Replace(" ", "")
         If tmpCostCenterOrigin.Length = 0 Then Throw New ApplicationException("CostCenterOrigin darf nicht leer sein!")
 
-        Dim tmp As List(Of dtsSession.tabCostCenterMappingsRow)
+        Dim lstCandidates As List(Of dtsSession.tabCostCenterMappingsRow)
         Dim CostCenterMapping As dtsSession.tabCostCenterMappingsRow
         ' Candidates are the mappings that start on or before the period: an earlier year, or
         ' the same year with a month not after PeriodMonth. A 0/0 entry always qualifies and
         ' sorts first. Example: entries 2020/3 and 2021/1 with period 2021/6 both qualify, in
         ' that order. With period 2020/2 neither qualifies.
-        tmp = (From CurrentCostCenterMapping As dtsSession.tabCostCenterMappingsRow _
+        lstCandidates = (From CurrentCostCenterMapping As dtsSession.tabCostCenterMappingsRow _
                            In _Session.DataSet.tabCostCenterMappings _
                         Where CurrentCostCenterMapping.CostCenterOrigin.Trim.ToLower.Replace(" ", "") = tmpCostCenterOrigin _
                         And ((CurrentCostCenterMapping.ValidFromYear = PeriodYear And CurrentCostCenterMapping.ValidFromMonth <= PeriodMonth) _
@@ -354,14 +354,14 @@ Friend Class clsCostCenterMappings
                       Order By CurrentCostCenterMapping.ValidFromYear, _
                                CurrentCostCenterMapping.ValidFromMonth).ToList
 
-        If Not tmp Is Nothing Then
-            If tmp.Count > 0 Then
-                'Nur dann CostCenterMapping = tmp(0), wenn für den Monat und das Jahr kein Mapping vorhanden ist. Sonst letztes Mapping aus tmp nehmen!//////////////////////////////
-                CostCenterMapping = tmp(0)
+        If Not lstCandidates Is Nothing Then
+            If lstCandidates.Count > 0 Then
+                'Nur dann CostCenterMapping = lstCandidates(0), wenn für den Monat und das Jahr kein Mapping vorhanden ist. Sonst letztes Mapping aus lstCandidates nehmen!//////////////////////////////
+                CostCenterMapping = lstCandidates(0)
                 ' The last candidate, the latest start, wins: 2021/1 in the example above. The
                 ' 0/0 entry sorts first, so it is used only when no dated entry qualifies.
-                If tmp.Count > 1 Then
-                    CostCenterMapping = tmp(tmp.Count - 1)
+                If lstCandidates.Count > 1 Then
+                    CostCenterMapping = lstCandidates(lstCandidates.Count - 1)
                 End If
 
                 result.Success = True
@@ -389,7 +389,7 @@ Friend Class clsCostCenterMappings
         If Not blnFound Then
             Dim tmpValidFromMonth As Integer
             Dim tmpValidFromYear As Integer
-            If tmp Is Nothing OrElse tmp.Count = 0 Then
+            If lstCandidates Is Nothing OrElse lstCandidates.Count = 0 Then
                 tmpValidFromMonth = 0
                 tmpValidFromYear = 0
             Else
@@ -494,7 +494,7 @@ Friend Class clsCostCenterMappings
             .InvalidFieldName = String.Empty
         End With
 
-        Dim rv As Boolean = False
+        Dim CtrlTypeFound As Boolean = False
         Dim Value As String = String.Empty
         Dim ValidationOK As Boolean = True
         Dim DataGridCell As DataGridViewCell = Nothing
@@ -504,9 +504,9 @@ Friend Class clsCostCenterMappings
         If Control Is Nothing Then Throw New ArgumentException("Control wurde nicht angegeben!")
 
         ' Only DataGridViewCell is accepted, and any other control type throws below.
-        If Not rv AndAlso TypeOf Control Is DataGridViewCell Then
+        If Not CtrlTypeFound AndAlso TypeOf Control Is DataGridViewCell Then
             DataGridCell = CType(Control, DataGridViewCell)
-            rv = True
+            CtrlTypeFound = True
 
             'Ist dann nicht der Fall wenn NewRow gerade per Cancel rückgängig gemacht wird.
             If DataGridCell.OwningRow.IsNewRow Then
@@ -518,7 +518,7 @@ Friend Class clsCostCenterMappings
             End If
         End If
 
-        If Not rv Then Throw New ArgumentException("Control wird nicht unterstützt!")
+        If Not CtrlTypeFound Then Throw New ArgumentException("Control wird nicht unterstützt!")
 
         If ValidationOK Then
             Dim tmpRow As DataGridViewRow
@@ -600,17 +600,17 @@ Friend Class clsCostCenterMappings
         ' skips them.
         Dim blnNewRow As Boolean = dgr.IsNewRow
 
-        Dim DataGridViewCell As DataGridViewCell
+        Dim CurrentCell As DataGridViewCell
         Dim Cell_validateResult As clsConverterBase.ValidateResult
 
 
         Try
-            For Each DataGridViewCell _
+            For Each CurrentCell _
                 In dgr.Cells
 
                 ' Cells are checked silently and the first failing cell ends the loop, so its
                 ' message is the one reported.
-                Cell_validateResult = Validate(DataGridViewCell, False)
+                Cell_validateResult = Validate(CurrentCell, False)
 
                 If Cell_validateResult.MessageID <> -1 Then
                     result = Cell_validateResult
@@ -639,7 +639,7 @@ Friend Class clsCostCenterMappings
 
             'JIRA-common-693 überprüfen ob für Gültig Ab (Monat, Jahr) und Kostenstelle Ursprung ein Eintrag mehrmals existiert
             If result.MessageID = -1 Then
-                Dim cntCostCenterMappingID As Integer = CType(dgr.Cells("CostCenterMappingID").Value, Integer)
+                Dim intCostCenterMappingID As Integer = CType(dgr.Cells("CostCenterMappingID").Value, Integer)
                 Dim strCostCenterOrigin As String = dgr.Cells("CostCenterOrigin").EditedFormattedValue.ToString.Trim.ToLower
                 Dim lstCostCenterMapping As List(Of dtsSession.tabCostCenterMappingsRow)
                 ' The duplicate rule matches the row check: another ID, the same origin after
@@ -647,7 +647,7 @@ Friend Class clsCostCenterMappings
                 lstCostCenterMapping = (From CurrentMapping As dtsSession.tabCostCenterMappingsRow _
                         In _Session.DataSet.tabCostCenterMappings _
                      Where CurrentMapping.RowState <> DataRowState.Deleted _
-                     Where CurrentMapping.CostCenterMappingID <> cntCostCenterMappingID _
+                     Where CurrentMapping.CostCenterMappingID <> intCostCenterMappingID _
                      And CurrentMapping.CostCenterOrigin.Trim.ToLower = strCostCenterOrigin _
                      And CurrentMapping.ValidFromMonth = ValidFromMonth _
                      And CurrentMapping.ValidFromYear = ValidFromYear).ToList
@@ -690,14 +690,14 @@ Friend Class clsCostCenterMappings
             .LogicObject = Me
         End With
 
-        Dim drForeign As dtsSession.tabCostCenterMappingsRow
+        Dim drMapping As dtsSession.tabCostCenterMappingsRow
         Dim Row_validateResult As clsConverterBase.ValidateResult
 
         ' Rows are checked in the view's sort order, and every row is visited even after a
         ' failure so each one gets its error marks.
         For Each drvCurrent As DataRowView In CostCenterMappingsView
-            drForeign = CType(drvCurrent.Row, dtsSession.tabCostCenterMappingsRow)
-            Row_validateResult = Validate(drForeign)
+            drMapping = CType(drvCurrent.Row, dtsSession.tabCostCenterMappingsRow)
+            Row_validateResult = Validate(drMapping)
 
             ' Only the general 795 is returned, and details live in the row and column errors.
             If Row_validateResult.MessageID <> -1 Then
