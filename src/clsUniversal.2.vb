@@ -131,7 +131,7 @@ Partial Friend Class clsUniversal
                 If R < 1 Then R = 1
                 If C < 1 Then C = 1 'Standardwerte
                 Try
-                    With CType(xlsWSheet.Range(xlsWSheet.Cells(1, 1), xlsWSheet.Cells(R, C)), Microsoft.Office.Interop.Excel.Range)
+                    With xlsWSheet.Range(xlsWSheet.Cells(1, 1), xlsWSheet.Cells(R, C))
                         With .Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeLeft)
                             .LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlContinuous
                             .Weight = Microsoft.Office.Interop.Excel.XlBorderWeight.xlThin
@@ -234,13 +234,13 @@ Partial Friend Class clsUniversal
         If Not done Then
             Try
                 If TypeOf c Is ComboBox Then
-                    Dim Grd As ComboBox = CType(c, ComboBox)
+                    Dim Cbo As ComboBox = CType(c, ComboBox)
                     ' Done is set before the search, so a ComboBox without a SelectedValue binding
                     ' still ends here and falls back to ValueMember.
                     done = True
-                    If Not Grd.DataBindings Is Nothing Then
+                    If Not Cbo.DataBindings Is Nothing Then
                         result = ""
-                        For Each bItem As Binding In Grd.DataBindings
+                        For Each bItem As Binding In Cbo.DataBindings
                             If bItem.PropertyName = "SelectedValue" Then
                                 result = bItem.BindingMemberInfo.BindingField
                                 Exit For
@@ -248,7 +248,7 @@ Partial Friend Class clsUniversal
                         Next
                     End If
                     If result = "" Then
-                        result = Grd.ValueMember
+                        result = Cbo.ValueMember
                     End If
                 End If
             Catch ex As Exception
@@ -258,11 +258,11 @@ Partial Friend Class clsUniversal
         If Not done Then
             Try
                 If TypeOf c Is CheckBox Then
-                    Dim Grd As CheckBox = CType(c, CheckBox)
+                    Dim Chk As CheckBox = CType(c, CheckBox)
                     done = True
-                    If Not Grd.DataBindings Is Nothing Then
+                    If Not Chk.DataBindings Is Nothing Then
                         result = ""
-                        For Each bItem As Binding In Grd.DataBindings
+                        For Each bItem As Binding In Chk.DataBindings
                             If bItem.PropertyName = "Checked" Then
                                 result = bItem.BindingMemberInfo.BindingField
                                 Exit For
