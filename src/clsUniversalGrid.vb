@@ -31,9 +31,9 @@ Partial Friend Class clsUniversal
         Dim fc As DataGridViewColumn
 
         If FieldType Is GetType(Boolean) Then
-            Dim e As New DataGridViewCheckBoxColumn()
-            e.FlatStyle = FlatStyle.Flat
-            fc = e
+            Dim CheckBoxColumn As New DataGridViewCheckBoxColumn()
+            CheckBoxColumn.FlatStyle = FlatStyle.Flat
+            fc = CheckBoxColumn
             fc.CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         Else
             fc = New DataGridViewTextBoxColumn()
