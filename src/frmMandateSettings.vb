@@ -118,10 +118,10 @@ Friend Class frmMandateSettings
     dlg.ShowNewFolderButton = False
     dlg.Description = Caption
 
-    Dim WizCurrentDir As String = CurrentTextBox.Text.Trim
-    If WizCurrentDir.Length > 0 Then
+    Dim CurrentFolder As String = CurrentTextBox.Text.Trim
+    If CurrentFolder.Length > 0 Then
       ' A missing folder leaves the dialog at its default start.
-      If Directory.Exists(WizCurrentDir) Then dlg.SelectedPath = WizCurrentDir
+      If Directory.Exists(CurrentFolder) Then dlg.SelectedPath = CurrentFolder
     End If
     
     If dlg.ShowDialog() = DialogResult.OK Then
@@ -147,7 +147,7 @@ Friend Class frmMandateSettings
   ''' visible, validates the whole form and turns on per-field validation. Hiding the form turns it
   ''' off, so hidden fields raise no errors.
   ''' </summary>
-  Private Sub frmSettingsCommon_Shown_Visible_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged, MyBase.Shown
+  Private Sub frmMandateSettings_Shown_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged, MyBase.Shown
     
     Dim eventenabled As Boolean = True
     
