@@ -27,7 +27,7 @@ Partial Class frmInternalFunctions
         Me.ButtonTest = New System.Windows.Forms.Button()
         Me.ButtonShowSessionDataset = New System.Windows.Forms.Button()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.LabelDatebasePath = New System.Windows.Forms.Label()
+        Me.LabelDatabasePath = New System.Windows.Forms.Label()
         Me.ButtonUnlockXMLFiles = New System.Windows.Forms.Button()
         Me.ButtonExportBaseDataSetSchema = New System.Windows.Forms.Button()
         Me.ButtonExportSessionDataset = New System.Windows.Forms.Button()
@@ -80,13 +80,13 @@ Partial Class frmInternalFunctions
         Me.Label3.TabIndex = 18
         Me.Label3.Text = "Aktuelles Database-Verzeichnis:"
         '
-        'LabelDatebasePath
+        'LabelDatabasePath
         '
-        Me.LabelDatebasePath.Location = New System.Drawing.Point(191, 420)
-        Me.LabelDatebasePath.Name = "LabelDatebasePath"
-        Me.LabelDatebasePath.Size = New System.Drawing.Size(691, 15)
-        Me.LabelDatebasePath.TabIndex = 19
-        Me.LabelDatebasePath.Text = "Label4"
+        Me.LabelDatabasePath.Location = New System.Drawing.Point(191, 420)
+        Me.LabelDatabasePath.Name = "LabelDatabasePath"
+        Me.LabelDatabasePath.Size = New System.Drawing.Size(691, 15)
+        Me.LabelDatabasePath.TabIndex = 19
+        Me.LabelDatabasePath.Text = "Label4"
         '
         'ButtonUnlockXMLFiles
         '
@@ -143,7 +143,7 @@ Partial Class frmInternalFunctions
         Me.Controls.Add(Me.ButtonUnlockXMLFiles)
         Me.Controls.Add(Me.ButtonExportSessionDataset)
         Me.Controls.Add(Me.ButtonExportBaseDataSetSchema)
-        Me.Controls.Add(Me.LabelDatebasePath)
+        Me.Controls.Add(Me.LabelDatabasePath)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.ButtonShowSessionDataset)
         Me.Controls.Add(Me.ButtonTest)
@@ -166,7 +166,7 @@ Partial Class frmInternalFunctions
     Friend WithEvents ButtonTest As System.Windows.Forms.Button
     Friend WithEvents ButtonShowSessionDataset As System.Windows.Forms.Button
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents LabelDatebasePath As System.Windows.Forms.Label
+    Friend WithEvents LabelDatabasePath As System.Windows.Forms.Label
     Friend WithEvents ButtonUnlockXMLFiles As System.Windows.Forms.Button
     Friend WithEvents ButtonExportBaseDataSetSchema As System.Windows.Forms.Button
     Friend WithEvents ButtonExportSessionDataset As System.Windows.Forms.Button

@@ -10,7 +10,7 @@ Friend Class frmInternalFunctions
     ''' Holds the converter and caches its session; the session is read once here, so a later change
     ''' on the converter is not seen by this form.
     ''' </summary>
-    Friend Sub New(value As clsConverterBase)
+    Friend Sub New(Converter As clsConverterBase)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -18,7 +18,7 @@ Friend Class frmInternalFunctions
         TopLevel = True
         CenterToScreen()
 
-        _Converter = value
+        _Converter = Converter
         _Session = _Converter.Session
 
     End Sub
@@ -108,7 +108,7 @@ Friend Class frmInternalFunctions
 
     Private Sub frmInternalFunctions_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
-        LabelDatebasePath.Text = _Converter.DataPath
+        LabelDatabasePath.Text = _Converter.DataPath
 
     End Sub
 
