@@ -51,7 +51,7 @@ Friend Class frmLog
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCells
 
             Dim c As DataGridViewTextBoxColumn
-            Dim e As DataGridViewCheckBoxColumn
+            Dim cb As DataGridViewCheckBoxColumn
             Dim fc As DataGridViewColumn
 
             c = New DataGridViewTextBoxColumn()
@@ -69,12 +69,12 @@ Friend Class frmLog
             .Columns.Add(c)
 
 
-            e = New DataGridViewCheckBoxColumn()
-            e.HeaderText = "Erledigt"
-            e.Name = "Done"
-            e.DataPropertyName = "Done"
-            e.FlatStyle = FlatStyle.Flat
-            fc = e
+            cb = New DataGridViewCheckBoxColumn()
+            cb.HeaderText = "Erledigt"
+            cb.Name = "Done"
+            cb.DataPropertyName = "Done"
+            cb.FlatStyle = FlatStyle.Flat
+            fc = cb
 
             fc.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
 
@@ -83,7 +83,7 @@ Friend Class frmLog
             ' Done is the only editable column, so ticking a box writes back through the bound
             ' view.
             fc.ReadOnly = False
-            .Columns.Add(e)
+            .Columns.Add(cb)
 
 
             c = New DataGridViewTextBoxColumn()
@@ -299,7 +299,7 @@ Friend Class frmLog
         Dim XLSFullFileName As String = ""
         Dim XLSFileName As String = ""
         Dim gRow As DataGridViewRow
-        Dim myA As MsgBoxResult
+        Dim Answer As MsgBoxResult
 
         Try
             gRow = DataGridview1.CurrentRow
@@ -321,8 +321,8 @@ Friend Class frmLog
 
             If DataOK Then
                 ' Any answer other than Yes cancels without changes.
-                myA = _Messenger.Message(852).Show(XLSFileName)
-                If Not myA = MsgBoxResult.Yes Then
+                Answer = _Messenger.Message(852).Show(XLSFileName)
+                If Not Answer = MsgBoxResult.Yes Then
                     DataOK = False
                 End If
             End If
