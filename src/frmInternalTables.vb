@@ -10,12 +10,10 @@ Friend Class frmInternalTables
         _DataSetToShow = DataSetToShow
 
         Dim myTableNames As New ArrayList
-        Dim myIndex As Integer = -1
         Dim myTable As DataTable
 
         For Each myTable In _DataSetToShow.Tables
 
-            myIndex += 1
             myTableNames.Add(myTable.TableName)
 
         Next
