@@ -73,7 +73,7 @@ Friend Class clsXLSReader
       Dim AreaStartRow As Integer
       Dim AreaDataStartRow As Integer
       Dim AreaStartColumn As Integer
-      Dim AreEndRow As Integer
+      Dim AreaEndRow As Integer
       Dim AreaDataEndRow As Integer
       Dim AreaEndColumn As Integer
       Dim AreaAmountColumn As Integer
@@ -1049,7 +1049,7 @@ Friend Class clsXLSReader
       Dim AreaTitleRows As List(Of clsRange) = Nothing
       Dim AreaDataStartRow As Integer = 0
       Dim AreaDataEndRow As Integer = 0
-      Dim AreEndRow As Integer = 0
+      Dim AreaEndRow As Integer = 0
       Dim AreaStartColumn As Integer = 0
       Dim AreaAmountColumn As Integer = 0
       Dim AreaHoursColumn As Integer = 0
@@ -1109,11 +1109,11 @@ Friend Class clsXLSReader
             _Session.Log.AddLogEntry(clsLog.LogTypeID.Failure, "Das Ende des Abrechnungsbereiches konnte nicht ermittelt werden ('Monatsergebnis' fehlt).", XLSFileToRead, XLSFileName, WorkSheetName)
 
          Else
-            AreEndRow = AreaTitleRows(0).Row
+            AreaEndRow = AreaTitleRows(0).Row
             ' The data rows run from below the header row to above "Monatsergebnis". If
             ' "Monatsergebnis" lies above the header row, the data loop in GetWagePositionItems
             ' runs zero times.
-            AreaDataEndRow = AreEndRow - 1
+            AreaDataEndRow = AreaEndRow - 1
          End If
 
       End If
@@ -1181,7 +1181,7 @@ Friend Class clsXLSReader
          Result.Success = False
          Result.AreaStartRow = 0
          Result.AreaDataStartRow = 0
-         Result.AreEndRow = 0
+         Result.AreaEndRow = 0
          Result.AreaDataEndRow = 0
          Result.AreaStartColumn = 0
          Result.AreaEndColumn = 0
@@ -1192,7 +1192,7 @@ Friend Class clsXLSReader
          Result.Success = True
          Result.AreaStartRow = AreaStartRow
          Result.AreaDataStartRow = AreaDataStartRow
-         Result.AreEndRow = AreEndRow
+         Result.AreaEndRow = AreaEndRow
          Result.AreaDataEndRow = AreaDataEndRow
          Result.AreaStartColumn = AreaStartColumn
          Result.AreaEndColumn = AreaEndColumn
@@ -1331,7 +1331,7 @@ Friend Class clsXLSReader
             ' All cells below "Monatsergebnis", from the start column rightwards, are joined line
             ' by line into one "Bemerkung" item with all values 0.
             Dim RemarksLines As List(Of clsRange) = (From CurrentRange As clsRange In Ranges _
-                                                     Where CurrentRange.Row > .AreEndRow _
+                                                     Where CurrentRange.Row > .AreaEndRow _
                                                        And CurrentRange.Column >= .AreaStartColumn _
                                                      Order By CurrentRange.Row, CurrentRange.Column).ToList
             If Not (RemarksLines Is Nothing OrElse RemarksLines.Count <= 0) Then
@@ -1363,7 +1363,7 @@ Friend Class clsXLSReader
             ' ab der breich unterhalb des Abrechnungsbereiches
             ' in der ersten Spalte rechts enthalten sein
             Dim SumDataRow As List(Of clsRange) = (From CurrentRange As clsRange In Ranges _
-                                                   Where CurrentRange.Row > WagePositionsArea.AreEndRow _
+                                                   Where CurrentRange.Row > WagePositionsArea.AreaEndRow _
                                                      And CurrentRange.Column = WagePositionsArea.AreaStartColumn _
                                                    Order By CurrentRange.Row, CurrentRange.Column).ToList
 
