@@ -1046,7 +1046,7 @@ Friend Class clsXLSReader
       Dim AreaOK As Boolean = True
       Dim AreaStartRow As Integer = 0
       Dim AreaTitleRow As Integer = 0
-      Dim AreaTitleRows As List(Of clsRange) = Nothing
+      Dim AreaEndRanges As List(Of clsRange) = Nothing
       Dim AreaDataStartRow As Integer = 0
       Dim AreaDataEndRow As Integer = 0
       Dim AreaEndRow As Integer = 0
@@ -1099,17 +1099,17 @@ Friend Class clsXLSReader
       '3) Endkriterium: in der Startspalte unterhalb des Beginns ein Eintrag, der mit
       '   "Monatsergebnis" beginnt
       If AreaOK Then
-         AreaTitleRows = (From CurrentRange As clsRange In Ranges _
+         AreaEndRanges = (From CurrentRange As clsRange In Ranges _
                          Where CurrentRange.Row > AreaStartRow _
                            And CurrentRange.Column = AreaStartColumn _
                            And CurrentRange.Value.ToLower.Trim.StartsWith("monatsergebnis") _
                          Order By CurrentRange.Row).ToList
-         If AreaTitleRows Is Nothing OrElse AreaTitleRows.Count <= 0 Then
+         If AreaEndRanges Is Nothing OrElse AreaEndRanges.Count <= 0 Then
             AreaOK = False
             _Session.Log.AddLogEntry(clsLog.LogTypeID.Failure, "Das Ende des Abrechnungsbereiches konnte nicht ermittelt werden ('Monatsergebnis' fehlt).", XLSFileToRead, XLSFileName, WorkSheetName)
 
          Else
-            AreaEndRow = AreaTitleRows(0).Row
+            AreaEndRow = AreaEndRanges(0).Row
             ' The data rows run from below the header row to above "Monatsergebnis". If
             ' "Monatsergebnis" lies above the header row, the data loop in GetWagePositionItems
             ' runs zero times.
@@ -1444,15 +1444,15 @@ Friend Class clsXLSReader
 
       Dim GetDayResult As Decimal = 0
 
-      Dim AreaAmountRanges As List(Of clsRange) = (From CurrentPosValue As clsRange In PositionValues _
-                                                   Where CurrentPosValue.Column >= HoursPosValue.Column + 1 _
-                                                     And CurrentPosValue.Row = HoursPosValue.Row _
-                                                   ).ToList
+      Dim RightOfHoursRanges As List(Of clsRange) = (From CurrentPosValue As clsRange In PositionValues _
+                                                     Where CurrentPosValue.Column >= HoursPosValue.Column + 1 _
+                                                       And CurrentPosValue.Row = HoursPosValue.Row _
+                                                     ).ToList
       ' PositionValues is ordered by column, so the first match is the nearest cell to the right.
-      If Not (AreaAmountRanges Is Nothing OrElse AreaAmountRanges.Count <= 0) Then
+      If Not (RightOfHoursRanges Is Nothing OrElse RightOfHoursRanges.Count <= 0) Then
 
          'Range auf Tageswert prüfen
-         Dim ToCheckRange As clsRange = AreaAmountRanges(0)
+         Dim ToCheckRange As clsRange = RightOfHoursRanges(0)
 
          Dim ToCheckOk As Boolean = True
          Dim ToCheckValue As String = ""
