@@ -424,11 +424,11 @@ Friend Class clsXLSReader
       'Anzahl der aktuell erzeuten Lohnbuchungen bei diesem Aufruf
       Dim WageBookingsCreated As Integer = 0
 
-      Dim PersonalNoMappingAdded As New clsPersonalNoMappings.GetAddisonPersonalNoResult
-      Dim CostCenterMappingAdded As New clsCostCenterMappings.GetAddisonCostCenterResult
+      Dim PersonalNoMappingResult As New clsPersonalNoMappings.GetAddisonPersonalNoResult
+      Dim CostCenterMappingResult As New clsCostCenterMappings.GetAddisonCostCenterResult
 
-      Dim PersonalNoMappingOverflowAdded As Boolean = False
-      Dim CostCenterMappingOverflowAdded As Boolean = False
+      Dim PersonalNoMappingAdded As Boolean = False
+      Dim CostCenterMappingAdded As Boolean = False
 
       'Ranges aus dem Datenarray erzeugen
       Dim Ranges As List(Of clsRange) = GetRanges(DataArray)
@@ -501,46 +501,46 @@ Friend Class clsXLSReader
 
       'Überleitung Personalnummer
       If WageBookingOK Then
-         PersonalNoMappingAdded = _Session.PersonalNoMappings.GetAddisonPersonalNo(GetPeriodResult.PeriodMonth, GetPeriodResult.PeriodYear, GetPersonalNoResult.PersonalNo _
-                                                                         , GetPersonalNameResult.PersonalName _
-                                                                         , XLSFileToRead, XLSFileName, WorkSheetName)
+         PersonalNoMappingResult = _Session.PersonalNoMappings.GetAddisonPersonalNo(GetPeriodResult.PeriodMonth, GetPeriodResult.PeriodYear, GetPersonalNoResult.PersonalNo _
+                                                                          , GetPersonalNameResult.PersonalName _
+                                                                          , XLSFileToRead, XLSFileName, WorkSheetName)
 
-         If PersonalNoMappingAdded.Success = False Then
+         If PersonalNoMappingResult.Success = False Then
             WageBookingOK = False
          End If
 
          ' An ignored personnel number leaves WageBookingOK unchanged. The sheet then counts as
          ' successful with zero bookings.
-         If PersonalNoMappingAdded.Ignore Then
+         If PersonalNoMappingResult.Ignore Then
             WageBookingIgnored = True
             _Session.Log.AddLogEntry(clsLog.LogTypeID.Warning, "Personal-Nr. " & GetPersonalNoResult.PersonalNo & ", " & GetPersonalNameResult.PersonalName _
                                      & " wird ignoriert." & vbNewLine _
                                      & "Für diese Personal-Nr. werden keine Lohnbuchungen erzeugt.", XLSFileToRead, XLSFileName, WorkSheetName)
          End If
 
-         If PersonalNoMappingAdded.Added Then
-            PersonalNoMappingOverflowAdded = True
+         If PersonalNoMappingResult.Added Then
+            PersonalNoMappingAdded = True
          End If
       End If
 
       'Überleitung Kostenstelle
       If WageBookingOK And Not WageBookingIgnored Then
-         CostCenterMappingAdded = _Session.CostCenterMappings.GetAddisonCostCenter(GetPeriodResult.PeriodMonth, GetPeriodResult.PeriodYear _
-                                                                        , GetCostCenterResult.CostCenter _
-                                                                        , XLSFileToRead, XLSFileName, WorkSheetName)
-         If CostCenterMappingAdded.Success = False Then
+         CostCenterMappingResult = _Session.CostCenterMappings.GetAddisonCostCenter(GetPeriodResult.PeriodMonth, GetPeriodResult.PeriodYear _
+                                                                         , GetCostCenterResult.CostCenter _
+                                                                         , XLSFileToRead, XLSFileName, WorkSheetName)
+         If CostCenterMappingResult.Success = False Then
             WageBookingOK = False
          End If
 
-         If CostCenterMappingAdded.Ignore Then
+         If CostCenterMappingResult.Ignore Then
             WageBookingIgnored = True
             _Session.Log.AddLogEntry(clsLog.LogTypeID.Warning, "Die Kostenstelle " & GetCostCenterResult.CostCenter _
                                      & " wird ignoriert." & vbNewLine _
                                      & "Für diese Kostenstelle werden keine Lohnbuchungen erzeugt.", XLSFileToRead, XLSFileName, WorkSheetName)
          End If
 
-         If CostCenterMappingAdded.Added Then
-            CostCenterMappingOverflowAdded = True
+         If CostCenterMappingResult.Added Then
+            CostCenterMappingAdded = True
          End If
 
       End If
@@ -551,7 +551,7 @@ Friend Class clsXLSReader
 
             'Überleitungsmapping zum Positionsnamen ermitteln
             Dim WageMap As List(Of clsWageMappings.clsWageMappingItem) = _Session.WageMappings.GetWageMapping(WagePosition.PositionName _
-                                                                                                               , PersonalNoMappingAdded.IsTemporaryCoworker _
+                                                                                                               , PersonalNoMappingResult.IsTemporaryCoworker _
                                                                                                                , GetPeriodResult.PeriodMonth _
                                                                                                                , GetPeriodResult.PeriodYear _
                                                                                                                , XLSFileToRead, XLSFileName, WorkSheetName)
@@ -600,9 +600,9 @@ Friend Class clsXLSReader
                Dim WagebRow As dtsSession.tabWageBookingsRow = _Session.DataSet.tabWageBookings.NewtabWageBookingsRow
 
                With WagebRow
-                  .PersonalNo = PersonalNoMappingAdded.PersonalNoAddison
+                  .PersonalNo = PersonalNoMappingResult.PersonalNoAddison
                   .CoworkerName = GetPersonalNameResult.PersonalName
-                  .IsTemporaryCoworker = PersonalNoMappingAdded.IsTemporaryCoworker
+                  .IsTemporaryCoworker = PersonalNoMappingResult.IsTemporaryCoworker
 
                   .LANo = PositionLANo
 
@@ -634,7 +634,7 @@ Friend Class clsXLSReader
                      End If
                   End If
 
-                  .CostCenter = CostCenterMappingAdded.CostCenterAddison
+                  .CostCenter = CostCenterMappingResult.CostCenterAddison
                   .Remarks = WagePosition.Remarks
                   If .Remarks.Length > 0 Then
                      .Remarks &= vbNewLine
@@ -720,8 +720,8 @@ Friend Class clsXLSReader
          CreateOK.Success = False
       End If
 
-      CreateOK.CostCenterMappingAdded = CostCenterMappingOverflowAdded
-      CreateOK.PersonalNoMappingAdded = PersonalNoMappingOverflowAdded
+      CreateOK.CostCenterMappingAdded = CostCenterMappingAdded
+      CreateOK.PersonalNoMappingAdded = PersonalNoMappingAdded
 
       CreateOK.WageBookingsCreated = WageBookingsCreated
 
