@@ -785,7 +785,7 @@ Friend Class clsXLSReader
             PeriodYear = Convert.ToInt32(PeriodParts(1))
 
          Catch ex As Exception
-            _Session.Log.AddLogEntry(clsLog.LogTypeID.Failure, "Abrechnungszeitraum " & PeriodStr.ToString & " kann nicht in Monmat und Jahr zerlegt werden.", XLSFileToRead, XLSFileName, WorkSheetName)
+            _Session.Log.AddLogEntry(clsLog.LogTypeID.Failure, "Abrechnungszeitraum " & PeriodStr & " kann nicht in Monmat und Jahr zerlegt werden.", XLSFileToRead, XLSFileName, WorkSheetName)
             PeriodOK = False
 
          End Try
@@ -1240,8 +1240,6 @@ Friend Class clsXLSReader
                ' "b" give " a b", so the remarks text starts with a space when it is not empty.
                Dim PositionRemarks As String = ""
 
-               Dim LastCol As Integer = CurrentRowRanges(CurrentRowRanges.Count - 1).Column
-
                'Die Startspalte enthält den Namen der Abrechnungsposition
                PositionName = ""
                For Each CurrentPosRange As clsRange In CurrentRowRanges
@@ -1310,8 +1308,7 @@ Friend Class clsXLSReader
                   If GetItemsOK Then
                      If (PositionAmount <> 0 Or PositionHours <> 0 Or PositionDays <> 0) _
                      And PositionName.Length > 0 Then
-                        Dim PosItem As New clsWagePositionItem(PositionName, PositionAmount, PositionHours, PositionDays, PositionRemarks)
-                        WagePositionItems.Add(PosItem)
+                        WagePositionItems.Add(New clsWagePositionItem(PositionName, PositionAmount, PositionHours, PositionDays, PositionRemarks))
                      End If
 
                   End If
@@ -1344,8 +1341,7 @@ Friend Class clsXLSReader
                Next
 
                'Bemerkung als Positionsitem hinzufügen. Dieser Positionsname wird in keiner Mappingtabelle zu finden sein und liefert immer ein Mapping für die Lohnart 0
-               Dim PosItem As New clsWagePositionItem("Bemerkung", 0, 0, 0, RemarksText)
-               WagePositionItems.Add(PosItem)
+               WagePositionItems.Add(New clsWagePositionItem("Bemerkung", 0, 0, 0, RemarksText))
             End If
          End If
 
@@ -1411,8 +1407,7 @@ Friend Class clsXLSReader
                Next
 
                'Bemerkung als Positionsitem hinzufügen. Dieser Positionsname wird in keiner Mappingtabelle zu finden sein und liefert immer ein Mapping für die Lohnart 0
-               Dim PosItem As New clsWagePositionItem("Bemerkung", 0, 0, 0, RemarksText)
-               WagePositionItems.Add(PosItem)
+               WagePositionItems.Add(New clsWagePositionItem("Bemerkung", 0, 0, 0, RemarksText))
             End If
          End If
       End If
