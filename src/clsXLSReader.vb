@@ -1351,9 +1351,9 @@ Friend Class clsXLSReader
       If GetItemsOK Then
          ' The month sum and the remarks below it are optional. When they are not found, no error
          ' is logged and the items already read are kept.
-         Dim MonthSouceRangesResult As New With {.DataOK = True, .FirstColumn = 0, .FirstRow = 0}
+         Dim MonthSumRangesResult As New With {.DataOK = True, .FirstColumn = 0, .FirstRow = 0}
 
-         With MonthSouceRangesResult
+         With MonthSumRangesResult
 
             '1) Monatssummen
             ' ab der breich unterhalb des Abrechnungsbereiches
@@ -1392,9 +1392,9 @@ Friend Class clsXLSReader
          End With
 
          '2) Bemerkung. Muss ganz links unterhalb der Monatssumme liegen
-         If GetItemsOK AndAlso MonthSouceRangesResult.DataOK Then
+         If GetItemsOK AndAlso MonthSumRangesResult.DataOK Then
             Dim RemarksLines As List(Of clsRange) = (From CurrentRange As clsRange In Ranges _
-                                                     Where CurrentRange.Row > MonthSouceRangesResult.FirstRow _
+                                                     Where CurrentRange.Row > MonthSumRangesResult.FirstRow _
                                                        And CurrentRange.Column < WagePositionsArea.AreaStartColumn _
                                                      Order By CurrentRange.Row, CurrentRange.Column).ToList
             If Not (RemarksLines Is Nothing OrElse RemarksLines.Count <= 0) Then
