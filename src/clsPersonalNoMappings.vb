@@ -19,8 +19,7 @@ Friend Class clsPersonalNoMappings
    Friend Sub New(ByVal Session As clsSession)
       Me._Session = Session
       Me._Messenger = _Session.Parent.Messenger
-      Dim oPersonalNoMappingsTable As PRIVONOR.dtsSession.tabPersonalNoMappingsDataTable = _Session.DataSet.tabPersonalNoMappings
-      With oPersonalNoMappingsTable
+      With _Session.DataSet.tabPersonalNoMappings
          .PersonalNoOriginColumn.DefaultValue = ""
          .PersonalNoAddisonColumn.DefaultValue = 0
          .CoworkerNameColumn.DefaultValue = ""
@@ -408,7 +407,7 @@ Friend Class clsPersonalNoMappings
       Result.InvalidFieldName = ""
       Result.LogicObject = Me
 
-      Dim TableHasError As Boolean = False
+      Dim RowHasError As Boolean = False
 
       Dim ValidateRow As Boolean = True
       If dr Is Nothing Then ValidateRow = False
@@ -423,19 +422,19 @@ Friend Class clsPersonalNoMappings
          For Each dcCurrent As DataColumn In dr.Table.Columns
             Dim ValResult = Me.Validate(dcCurrent.ColumnName, dr(dcCurrent.ColumnName).ToString)
             If ValResult.MessageID >= 0 Then
-               TableHasError = True
+               RowHasError = True
                dr.SetColumnError(dcCurrent.ColumnName, _Messenger.Message(ValResult.MessageID).Text(ValResult.MsgParams))
             End If
          Next
-         If Not TableHasError Then
+         If Not RowHasError Then
             If dr.ValidFromMonth <> 0 And dr.ValidFromYear = 0 _
                Or dr.ValidFromMonth = 0 And dr.ValidFromYear <> 0 Then
                dr.SetColumnError("ValidFromMonth", _Messenger.Message(810).Text)
-               TableHasError = True
+               RowHasError = True
             End If
          End If
 
-         If Not TableHasError Then
+         If Not RowHasError Then
             ' Deleted and detached rows are skipped, and their values are never compared.
             Dim Mapping = (From CurrentMapping As dtsSession.tabPersonalNoMappingsRow _
                        In _Session.DataSet.tabPersonalNoMappings _
@@ -447,27 +446,27 @@ Friend Class clsPersonalNoMappings
                        AndAlso CurrentMapping.PersonalNoOrigin.Trim.ToLower = dr.PersonalNoOrigin.Trim.ToLower).ToList
             If Not Mapping Is Nothing AndAlso Mapping.Count > 0 Then
                dr.SetColumnError("ValidFromMonth", _Messenger.Message(791).Text())
-               TableHasError = True
+               RowHasError = True
             End If
          End If
 
-         If Not TableHasError Then
+         If Not RowHasError Then
             ' Rows marked Ignore may keep PersonalNoAddison 0.
             If Not dr.Ignore AndAlso dr.PersonalNoAddison = 0 Then
                dr.SetColumnError("PersonalNoAddison", _Messenger.Message(799).Text)
-               TableHasError = True
+               RowHasError = True
             End If
          End If
          '////////////////////////////////////////////////////////////////////
 
          'Zeilenvalidierung
          '////////////////////////////////////////////////////////////////////
-         If TableHasError Then
+         If RowHasError Then
             ' The row error text is what SetHoldInView looks for to keep the row visible.
             dr.RowError = _Messenger.Message(790).Text()
             Result.MessageID = 790
          End If
-         If Not TableHasError Then
+         If Not RowHasError Then
             dr.RowError = ""
          End If
          '////////////////////////////////////////////////////////////////////
@@ -495,7 +494,7 @@ Friend Class clsPersonalNoMappings
                MessageID = Convert.ToInt32(_ValidFromMonthValidator.GeneralMessage)
             End If
          Case "ValidFromYear"
-            ' Year bounds are 2013 to 2025, with 0 allowed for undated rows.
+            ' Year bounds are 2013 to 2030, with 0 allowed for undated rows.
             If Not _ValidFromYearValidator.Validate(Value) Then
                MessageID = Convert.ToInt32(_ValidFromYearValidator.GeneralMessage)
             End If
