@@ -304,9 +304,9 @@ Friend Class clsWageBookings
 		ResetHoldInView()
 
 		_Session.DataSet.tabWageBookings.AcceptChanges()
-		Dim drValids As List(Of dtsSession.tabWageBookingsRow) = _Session.DataSet.tabWageBookings.Where(Function(drCurrent) (drCurrent.HasErrors) Or (drCurrent.LANo = 0 And drCurrent.Remarks.Trim.Length > 0)).ToList
-		If Not drValids Is Nothing AndAlso drValids.Count > 0 Then
-			For Each dr As dtsSession.tabWageBookingsRow In drValids
+		Dim drHoldInView As List(Of dtsSession.tabWageBookingsRow) = _Session.DataSet.tabWageBookings.Where(Function(drCurrent) (drCurrent.HasErrors) Or (drCurrent.LANo = 0 And drCurrent.Remarks.Trim.Length > 0)).ToList
+		If Not drHoldInView Is Nothing AndAlso drHoldInView.Count > 0 Then
+			For Each dr As dtsSession.tabWageBookingsRow In drHoldInView
 				dr.HoldInView = True
 				dr.AcceptChanges()
 			Next
@@ -316,9 +316,9 @@ Friend Class clsWageBookings
 
 	Friend Sub ResetHoldInView()
 		_Session.DataSet.tabWageBookings.AcceptChanges()
-		Dim drValids As List(Of dtsSession.tabWageBookingsRow) = _Session.DataSet.tabWageBookings.Where(Function(drCurrent) (drCurrent.HoldInView)).ToList
-		If Not drValids Is Nothing AndAlso drValids.Count > 0 Then
-			For Each dr As dtsSession.tabWageBookingsRow In drValids
+		Dim drHoldInView As List(Of dtsSession.tabWageBookingsRow) = _Session.DataSet.tabWageBookings.Where(Function(drCurrent) (drCurrent.HoldInView)).ToList
+		If Not drHoldInView Is Nothing AndAlso drHoldInView.Count > 0 Then
+			For Each dr As dtsSession.tabWageBookingsRow In drHoldInView
 				dr.HoldInView = False
 				dr.AcceptChanges()
 			Next
@@ -372,17 +372,17 @@ Friend Class clsWageBookings
 		End If
 
 		If CheckControlName Then
-			Dim xdr As DataGridViewRow = CType(Control, DataGridViewCell).OwningRow
-			If xdr Is Nothing OrElse xdr.DataBoundItem Is Nothing Then
+			Dim dgr As DataGridViewRow = CType(Control, DataGridViewCell).OwningRow
+			If dgr Is Nothing OrElse dgr.DataBoundItem Is Nothing Then
 				CheckControlName = False
 			End If
 
 			If CheckControlName Then
-				If TypeOf xdr.DataBoundItem Is DataRowView Then
-					dr = CType(CType(xdr.DataBoundItem, DataRowView).Row, dtsSession.tabWageBookingsRow)
+				If TypeOf dgr.DataBoundItem Is DataRowView Then
+					dr = CType(CType(dgr.DataBoundItem, DataRowView).Row, dtsSession.tabWageBookingsRow)
 				End If
-				If TypeOf xdr.DataBoundItem Is DataRow Then
-					dr = CType(xdr.DataBoundItem, dtsSession.tabWageBookingsRow)
+				If TypeOf dgr.DataBoundItem Is DataRow Then
+					dr = CType(dgr.DataBoundItem, dtsSession.tabWageBookingsRow)
 				End If
 
 				If dr.RowState = DataRowState.Deleted Then CheckControlName = False
