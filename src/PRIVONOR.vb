@@ -680,7 +680,7 @@ Friend Class clsCostCenterMappings
     ''' </summary>
     ''' <param name="Level">Validierungs-Schwere</param>
     ''' <returns>Das Validierungs-Ergebnis</returns>
-    Friend Function Validate(ByVal Level As clsConverterBase.ValdiationLevels) As clsConverterBase.ValidateResult
+    Friend Function Validate(ByVal Level As clsConverterBase.ValidationLevels) As clsConverterBase.ValidateResult
 
         Dim result As New clsConverterBase.ValidateResult
         With result

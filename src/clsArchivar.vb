@@ -87,7 +87,7 @@ Friend Class clsArchivar
             _Session.OnArchivatingComplete()
 
         Catch ex As Exception
-            _Session.onArchivatingFailed()
+            _Session.OnArchivatingFailed()
             Throw
         End Try
 

@@ -49,7 +49,7 @@ Friend Class clsConverterBase
 
 
 #Region "Structures"
-    Friend Enum ValdiationLevels
+    Friend Enum ValidationLevels
         [Import]
         Edit
         [Export]

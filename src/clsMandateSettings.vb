@@ -58,7 +58,7 @@ Friend Class clsMandateSettings
     ''' Any other level value checks nothing and returns MessageID -1. A new table column throws
     ''' until it is listed in all three blocks.
     ''' </summary>
-    Friend Function Validate(ByVal Level As clsConverterBase.ValdiationLevels) As clsConverterBase.ValidateResult
+    Friend Function Validate(ByVal Level As clsConverterBase.ValidationLevels) As clsConverterBase.ValidateResult
         ' MessageID -1 means valid, and callers test exactly for that.
         Dim Result As New clsConverterBase.ValidateResult With {.MessageID = -1, .MsgParams = {}, .InvalidFieldName = ""}
 
@@ -68,7 +68,7 @@ Friend Class clsMandateSettings
         ' Column order decides which error is reported when several fields fail.
         For Each ColumnX As DataColumn In _Session.DataSet.tabMandateSettings.Columns
 
-            If Level = clsConverterBase.ValdiationLevels.Import Then
+            If Level = clsConverterBase.ValidationLevels.Import Then
                 Select Case ColumnX.ColumnName
                     Case "MandateID",
                          "MandateNo",
@@ -87,7 +87,7 @@ Friend Class clsMandateSettings
                 End Select
             End If
 
-            If Level = clsConverterBase.ValdiationLevels.Export Then
+            If Level = clsConverterBase.ValidationLevels.Export Then
                 Select Case ColumnX.ColumnName
                     Case "MandateID",
                          "ImportPath"
@@ -104,7 +104,7 @@ Friend Class clsMandateSettings
                 End Select
             End If
 
-            If Level = clsConverterBase.ValdiationLevels.Archivate Then
+            If Level = clsConverterBase.ValidationLevels.Archivate Then
                 Select Case ColumnX.ColumnName
                     Case "MandateID",
                          "ImportPath",

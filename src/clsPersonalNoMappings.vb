@@ -379,7 +379,7 @@ Friend Class clsPersonalNoMappings
     ''' <summary>
     ''' komplette Tabelle validieren
     ''' </summary>
-   Friend Function Validate(ByVal Level As clsConverterBase.ValdiationLevels) As clsConverterBase.ValidateResult
+   Friend Function Validate(ByVal Level As clsConverterBase.ValidationLevels) As clsConverterBase.ValidateResult
       Dim Result As New clsConverterBase.ValidateResult
       Result.MessageID = -1
       Result.MsgParams = New String() {}

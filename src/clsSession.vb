@@ -333,14 +333,14 @@ Friend Class clsSession
     ''' Only the Save level checks anything. Other levels always return MessageID -1 with no
     ''' LogicObject.
     ''' </summary>
-    Friend Function Validate(ByVal Level As clsConverterBase.ValdiationLevels) As clsConverterBase.ValidateResult
+    Friend Function Validate(ByVal Level As clsConverterBase.ValidationLevels) As clsConverterBase.ValidateResult
         Dim ReturnMessage As Integer = -1
         Dim LogicObject As Object = Nothing
 
         ' The first failing part wins, checked in this order: settings (801), staff numbers (803),
         ' cost centres (804). Calling the properties creates these objects if they do not exist
         ' yet.
-        If Level = clsConverterBase.ValdiationLevels.Save Then
+        If Level = clsConverterBase.ValidationLevels.Save Then
             If MandateSettings.Validate(Level).MessageID <> -1 Then
                 ReturnMessage = 801
                 LogicObject = MandateSettings
@@ -547,7 +547,7 @@ Friend Class clsSession
         RaiseEvent ArchivatingComplete()
     End Sub
 
-    Friend Sub onArchivatingFailed()
+    Friend Sub OnArchivatingFailed()
         RaiseEvent ArchivatingFailed()
     End Sub
 

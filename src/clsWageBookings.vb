@@ -482,7 +482,7 @@ Friend Class clsWageBookings
 	''' Checks every booking and reports progress to the session. Errors are stored on the rows;
 	''' the result only says, via 813, that at least one row failed.
 	''' </summary>
-	Friend Function Validate(ByVal Level As clsConverterBase.ValdiationLevels) As clsConverterBase.ValidateResult
+	Friend Function Validate(ByVal Level As clsConverterBase.ValidationLevels) As clsConverterBase.ValidateResult
 		Dim Result As New clsConverterBase.ValidateResult
 
 		Result.MessageID = -1

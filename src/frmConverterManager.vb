@@ -182,7 +182,7 @@ Friend Class frmConverterManager
 #Region "Einlesen, Exportieren, Archivieren, Speichern"
 
     Private Sub mnuImport_Click(sender As Object, e As EventArgs) Handles mnuImport.Click
-        If Not ShowValidateResult(_Session.MandateSettings.Validate(clsConverterBase.ValdiationLevels.Import)) Then Exit Sub
+        If Not ShowValidateResult(_Session.MandateSettings.Validate(clsConverterBase.ValidationLevels.Import)) Then Exit Sub
         Using Dlg As New FolderBrowserDialog
             Dlg.Description = "Importordner auswählen"
             Dlg.ShowNewFolderButton = False
@@ -231,8 +231,8 @@ Friend Class frmConverterManager
     ''' Checks the settings and every wage booking for the export.
     ''' </summary>
     Friend Function CheckExport() As Boolean
-        If Not ShowValidateResult(_Session.MandateSettings.Validate(clsConverterBase.ValdiationLevels.Export)) Then Return False
-        Return ShowValidateResult(_Session.WageBookings.Validate(clsConverterBase.ValdiationLevels.Export))
+        If Not ShowValidateResult(_Session.MandateSettings.Validate(clsConverterBase.ValidationLevels.Export)) Then Return False
+        Return ShowValidateResult(_Session.WageBookings.Validate(clsConverterBase.ValidationLevels.Export))
     End Function
 
     Friend Function ExportTo(ByVal Folder As String) As Integer
@@ -250,7 +250,7 @@ Friend Class frmConverterManager
     ''' Moves the workbooks into the archive. Returns the count, or -1 when the settings fail.
     ''' </summary>
     Friend Function Archivate() As Integer
-        If Not ShowValidateResult(_Session.MandateSettings.Validate(clsConverterBase.ValdiationLevels.Archivate)) Then Return -1
+        If Not ShowValidateResult(_Session.MandateSettings.Validate(clsConverterBase.ValidationLevels.Archivate)) Then Return -1
         Dim Count As Integer = _Session.Archivar.Archivate()
         _Messenger.Message(908).Show(Count.ToString)
         Return Count
@@ -264,7 +264,7 @@ Friend Class frmConverterManager
     ''' A failed check is shown, the data are saved either way.
     ''' </summary>
     Friend Sub SaveData()
-        If _Session IsNot Nothing Then ShowValidateResult(_Session.Validate(clsConverterBase.ValdiationLevels.Save))
+        If _Session IsNot Nothing Then ShowValidateResult(_Session.Validate(clsConverterBase.ValidationLevels.Save))
         _Converter.Save(False, False)
     End Sub
 

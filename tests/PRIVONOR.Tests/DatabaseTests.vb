@@ -1,5 +1,5 @@
 ''' <summary>
-''' Basisdatenbank und Mandantendatenbanken: anlegen, speichern, wieder lesen (issue 3).
+''' Basisdatenbank und Mandantendatenbanken: anlegen, speichern, wieder lesen.
 ''' </summary>
 Public Class DatabaseTests
 

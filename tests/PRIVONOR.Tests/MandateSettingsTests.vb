@@ -107,23 +107,23 @@ Public Class MandateSettingsTests
     <Fact>
     Public Sub EachLevelChecksOnlyItsOwnFieldsAndReportsTheFirstFailureInColumnOrder()
         Dim Row As dtsSession.tabMandateSettingsRow = _Settings.MandateSettingsRow
-        Dim Check = Function(Level As clsConverterBase.ValdiationLevels) _Settings.Validate(Level).MessageID
+        Dim Check = Function(Level As clsConverterBase.ValidationLevels) _Settings.Validate(Level).MessageID
 
         ' Empty name, export and archive folders unset
         Row.MandateName = ""
         Row.ImportPath = NewFolder()
-        Assert.Equal(-1, Check(clsConverterBase.ValdiationLevels.Import))
-        Assert.Equal(744, Check(clsConverterBase.ValdiationLevels.Export))
-        Assert.Equal(48, Check(clsConverterBase.ValdiationLevels.Archivate))
+        Assert.Equal(-1, Check(clsConverterBase.ValidationLevels.Import))
+        Assert.Equal(744, Check(clsConverterBase.ValidationLevels.Export))
+        Assert.Equal(48, Check(clsConverterBase.ValidationLevels.Archivate))
 
         ' Only the import folder unset
         Row.MandateName = "Sonne"
         Row.ImportPath = ""
         Row.ExportPath = NewFolder()
         Row.ArchiveRootPath = NewFolder()
-        Assert.Equal(42, Check(clsConverterBase.ValdiationLevels.Import))
-        Assert.Equal(-1, Check(clsConverterBase.ValdiationLevels.Export))
-        Assert.Equal(-1, Check(clsConverterBase.ValdiationLevels.Archivate))
+        Assert.Equal(42, Check(clsConverterBase.ValidationLevels.Import))
+        Assert.Equal(-1, Check(clsConverterBase.ValidationLevels.Export))
+        Assert.Equal(-1, Check(clsConverterBase.ValidationLevels.Archivate))
     End Sub
 
 End Class

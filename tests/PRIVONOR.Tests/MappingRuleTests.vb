@@ -86,7 +86,7 @@ Public Class MappingRuleTests
             .AddtabPersonalNoMappingsRow("g7", 508, "Gina", False, False, 1, 2030, False)
         End With
 
-        Assert.Equal(790, Session.PersonalNoMappings.Validate(clsConverterBase.ValdiationLevels.Save).MessageID)
+        Assert.Equal(790, Session.PersonalNoMappings.Validate(clsConverterBase.ValidationLevels.Save).MessageID)
 
         Dim IDs As Integer() = {789, 790, 791, 793, 808, 809, 810}
         Assert.Equal({"ValidFromMonth=791|790", "ValidFromMonth=791|790", "|", "ValidFromMonth=810|790", "PersonalNoAddison=789|790",
@@ -134,7 +134,7 @@ Public Class MappingRuleTests
             .AddtabCostCenterMappingsRow("k7", 7, False, 1, 2030, False)
         End With
 
-        Assert.Equal(795, Session.CostCenterMappings.Validate(clsConverterBase.ValdiationLevels.Save).MessageID)
+        Assert.Equal(795, Session.CostCenterMappings.Validate(clsConverterBase.ValidationLevels.Save).MessageID)
 
         ' Inner spaces count in the duplicate check ("kst1" is no duplicate of "KST 1").
         Dim IDs As Integer() = {794, 795, 796, 797, 810}

@@ -21,7 +21,7 @@ Public Class WageBookingRuleTests
         Add("Drunter", 0, -1, -100000000D, -1000000D, -10000D, 0, 0, 1999, "")
         Add("Drüber", 100000000, 10000, 100000000D, 1000000D, 10000D, 100000000, 13, 2031, "")
 
-        Assert.Equal(813, Session.WageBookings.Validate(clsConverterBase.ValdiationLevels.Save).MessageID)
+        Assert.Equal(813, Session.WageBookings.Validate(clsConverterBase.ValidationLevels.Save).MessageID)
 
         Dim Beyond As String = "PersonalNo=814,LANo=815,Amount=817,Hours=818,Days=819,CostCenter=816,PeriodMonth=820,PeriodYear=821|813"
         Assert.Equal({"|", "|", "|", "Amount=822|813", "LANo=823|813", Beyond, Beyond},
