@@ -11,19 +11,6 @@ Friend Class clsAddisonWriter
 
 #End Region
 
-#Region "Properties"
-
-    ''' <summary>
-    ''' Ruft die Parent-Session ab
-    ''' </summary>
-    Friend ReadOnly Property Parent() As clsSession
-        Get
-            Return _Session
-        End Get
-    End Property 'Parent()
-
-#End Region
-
 #Region "Methoden"
 
     ''' <summary>

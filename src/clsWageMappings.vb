@@ -76,13 +76,6 @@ Friend Class clsWageMappings
       Me._Session = Session
    End Sub
 #End Region
-#Region " Property "
-   Friend ReadOnly Property Parent As clsSession
-      Get
-         Return _Session
-      End Get
-   End Property
-#End Region
 #Region " Methods "
 
    ''' <summary>
